@@ -1,0 +1,261 @@
+Imports System.Drawing.Imaging
+Imports System.IO
+Imports Gma.QrCodeNet.Encoding
+Imports Gma.QrCodeNet.Encoding.Windows.Render
+Imports ZXing
+
+Partial Public Class Form1
+    Inherits MetroFramework.Forms.MetroForm
+
+    ''' <summary>
+    ''' Number appended to the file name, where 0 means no number. It is kept across clicks and
+    ''' only ever grows, so later images get higher numbers.
+    ''' </summary>
+    Private index As Integer
+
+    ''' <summary>
+    ''' 生成二维码方法
+    ''' </summary>
+    ''' <param name="e"></param>
+    ''' <param name="o"></param>
+    ''' <remarks></remarks>
+    Private Sub btn_make_Click(e As Object, o As EventArgs)
+        Dim size As DrawingSize
+        Dim fileName As String
+        Dim g As Graphics
+        Dim heightText As String
+        Dim logo As Image
+        Dim logoPos As Point
+        Dim codeImage As Bitmap
+        Dim qrCode As QrCode
+        Dim encoder As QrEncoder
+        Dim renderer As GraphicsRenderer
+        Dim widthText As String
+        Dim tries As Integer
+        Dim makeButton As Button
+        Dim parts As String()
+        Dim imgSize As Integer
+        Dim resetButton As Button
+
+        Me.MetroLabel1.Focus()
+        ' Fields are checked in order, and only the first empty one is reported.
+        If Me.txt_content.Text = "" Then
+            MessageBox.Show(Global.二维码生成器.My.Resources.message5, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        End If
+        If Me.txt_filename.Text = "" Then
+            MessageBox.Show(Global.二维码生成器.My.Resources.message6, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        End If
+        If Me.txt_path1.Text = "" Then
+            MessageBox.Show(Global.二维码生成器.My.Resources.message8, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        End If
+        If Me.txt_logo.Text = "" Then
+            MessageBox.Show(Global.二维码生成器.My.Resources.message7, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        End If
+        ' 验证文件是否存在
+        If Not My.Computer.FileSystem.FileExists(Me.txt_logo.Text) Then
+            MessageBox.Show(Global.二维码生成器.My.Resources.message9, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        End If
+
+        ' Disabled until the end of this method so a second click cannot start another run.
+        ' The text and state are restored below.
+        makeButton = Me.btn_make
+        makeButton.Text = Global.二维码生成器.My.Resources.message_nt
+        makeButton.Enabled = False
+        makeButton = Nothing
+        Me.pic_code.Image = Nothing
+
+        encoder = New QrEncoder(ErrorCorrectionLevel.M)
+        qrCode = encoder.Encode(Me.txt_content.Text)
+        ' With index 3 and file name "qr", the name becomes "qr3.png" after the folder and
+        ' separator. With index 0 it is just "qr.png".
+        If index <> 0 Then
+            parts = New String(4) {}
+            parts(0) = Me.txt_path1.Text
+            parts(1) = Global.二维码生成器.My.Resources.lblRoad
+            parts(2) = Me.txt_filename.Text
+            parts(3) = index.ToString()
+            parts(4) = ".png"
+            fileName = String.Concat(parts)
+        Else
+            fileName = Me.txt_path1.Text & Global.二维码生成器.My.Resources.lblRoad & Me.txt_filename.Text & ".png"
+        End If
+
+        ' Each module is db_cellsize pixels, with a two-module quiet zone on every side. For
+        ' example, 25 modules at 5 pixels give (25 + 4) * 5 = 145 pixels.
+        renderer = New GraphicsRenderer(New FixedModuleSize(CInt(Me.db_cellsize.Value.ToString()), QuietZoneModules.Two), Brushes.Black, Brushes.White)
+        size = renderer.SizeCalculation.GetSize(qrCode.Matrix.Width)
+        codeImage = New Bitmap(size.CodeWidth, size.CodeWidth)
+        g = Graphics.FromImage(codeImage)
+        renderer.Draw(g, qrCode.Matrix)
+        logo = Image.FromFile(Me.txt_logo.Text)
+        ' The logo is drawn at its own pixel size and centred with integer division. A logo
+        ' wider than the code gets a negative offset and is clipped. Level M recovers only
+        ' about 15% of the codewords, so a large logo can make the code unreadable.
+        logoPos = New Point((codeImage.Width - logo.Width) \ 2, (codeImage.Height - logo.Height) \ 2)
+        g.DrawImage(logo, logoPos.X, logoPos.Y, logo.Width, logo.Height)
+
+        tries = 0
+        ' Saves at the first candidate name that does not exist, stepping index up each time.
+        ' At most 1001 names are checked. If all are taken, nothing is saved here.
+        Do
+            If Not My.Computer.FileSystem.FileExists(fileName) Then
+                codeImage.Save(fileName, ImageFormat.Png)
+                Exit Do
+            End If
+            index += 1
+            parts = New String(4) {}
+            parts(0) = Me.txt_path1.Text
+            parts(1) = Global.二维码生成器.My.Resources.lblRoad
+            parts(2) = Me.txt_filename.Text
+            parts(3) = index.ToString()
+            parts(4) = ".png"
+            fileName = String.Concat(parts)
+            tries += 1
+        Loop While tries <= 1000
+
+        ' Blocks the UI thread for two seconds, and the form does not respond meanwhile.
+        Threading.Thread.Sleep(2000)
+
+        If My.Computer.FileSystem.FileExists(fileName) Then
+            MessageBox.Show(Global.二维码生成器.My.Resources.message2, Global.二维码生成器.My.Resources.message1, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            ' The size is read through a stream that is closed at End Using, so this read
+            ' leaves no handle open.
+            Using fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
+                Dim img As Image = Image.FromStream(fs)
+                imgSize = img.Width
+                widthText = imgSize.ToString()
+                imgSize = img.Height
+                heightText = imgSize.ToString()
+            End Using
+            Me.pic_code.Width = CInt(widthText)
+            Me.pic_code.Height = CInt(heightText)
+            ' Image.FromFile keeps the file locked while the picture shows it.
+            Me.pic_code.Image = Image.FromFile(fileName)
+            ' Centres the picture in the panel. An image larger than the panel gets a negative
+            ' offset.
+            Me.pic_code.Location = New Point(CInt((Me.pnl_code.Width - Me.pic_code.Width) / 2), CInt((Me.pnl_code.Height - Me.pic_code.Height) / 2))
+        Else
+            MessageBox.Show(Global.二维码生成器.My.Resources.message28, Global.二维码生成器.My.Resources.message1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+
+        ' Moves past the number just used, so the next click starts from the following name.
+        index += 1
+        resetButton = Me.btn_make
+        resetButton.Text = Global.二维码生成器.My.Resources.message_del
+        resetButton.Enabled = True
+        resetButton = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' 选择生成图片生成路径
+    ''' </summary>
+    ''' <param name="e"></param>
+    ''' <param name="o"></param>
+    ''' <remarks></remarks>
+    Private Sub btn_sel1_Click(e As Object, o As EventArgs)
+        Dim result As DialogResult
+        Dim path As String
+        Me.MetroLabel1.Focus()
+        Me.FolderBrowserDialog1.Description = Global.二维码生成器.My.Resources.message18
+        result = Me.FolderBrowserDialog1.ShowDialog()
+        If result = DialogResult.OK Then
+            path = Me.FolderBrowserDialog1.SelectedPath
+            ' An empty selection leaves the current path unchanged.
+            If path <> "" Then
+                Me.txt_path1.Text = path
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 选择二维码中间的图片
+    ''' </summary>
+    ''' <param name="e"></param>
+    ''' <param name="o"></param>
+    ''' <remarks></remarks>
+    Private Sub btn_logo_Click(e As Object, o As EventArgs)
+        Dim result As DialogResult
+        Dim path As String
+        Me.MetroLabel1.Focus()
+        MessageBox.Show(Global.二维码生成器.My.Resources.message19, Global.二维码生成器.My.Resources.message1, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+        result = Me.OpenFileDialog1.ShowDialog()
+        If result = DialogResult.OK Then
+            path = Me.OpenFileDialog1.FileName
+            Me.txt_logo.Text = path
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 打开输出文件夹
+    ''' </summary>
+    ''' <param name="e"></param>
+    ''' <param name="o"></param>
+    ''' <remarks></remarks>
+    Private Sub btn_open_Click(e As Object, o As EventArgs)
+        Me.MetroLabel1.Focus()
+        If Me.txt_path1.Text = "" Then
+            MessageBox.Show(Global.二维码生成器.My.Resources.message26, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        End If
+        Process.Start(Me.txt_path1.Text)
+    End Sub
+
+    Private Sub btn_about_Click(e As Object, o As EventArgs)
+        My.Forms.frmAbout.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Saved on every change. Empty text is not stored, so the last non-empty value is kept.
+    ''' </summary>
+    Private Sub txt_content_TextChanged(e As Object, o As EventArgs)
+        If Me.txt_content.Text <> "" Then
+            My.Settings.QrContent = Me.txt_content.Text
+            My.Settings.Save()
+        End If
+    End Sub
+
+    Private Sub txt_filename_TextChanged(e As Object, o As EventArgs)
+        If Me.txt_filename.Text <> "" Then
+            My.Settings.FileName = Me.txt_filename.Text
+            My.Settings.Save()
+        End If
+    End Sub
+
+    Private Sub txt_path1_TextChanged(e As Object, o As EventArgs)
+        If Me.txt_path1.Text <> "" Then
+            My.Settings.SavePath = Me.txt_path1.Text
+            My.Settings.Save()
+        End If
+    End Sub
+
+    Private Sub txt_logo_TextChanged(e As Object, o As EventArgs)
+        If Me.txt_logo.Text <> "" Then
+            My.Settings.LogoPath = Me.txt_logo.Text
+            My.Settings.Save()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 二维码解析
+    ''' </summary>
+    ''' <param name="e"></param>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Private Shared Function DecodeQrCode(e As Object) As String
+        ' e is a file path. Returns an empty string when no code is found in the image.
+        Dim reader As New BarcodeReader()
+        reader.Options.CharacterSet = "UTF-8"
+        Dim bmp As New Bitmap(CStr(e))
+        Dim result As ZXing.Result = reader.Decode(bmp)
+        If result Is Nothing Then
+            Return ""
+        End If
+        Return result.Text
+    End Function
+
+End Class

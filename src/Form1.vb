@@ -1,0 +1,170 @@
+Imports System.IO
+Imports System.Drawing.Imaging
+Imports Gma.QrCodeNet.Encoding
+Imports Gma.QrCodeNet.Encoding.Windows.Render
+
+Partial Public Class Form1
+    Inherits MetroFramework.Forms.MetroForm
+
+    ''' <summary>
+    ''' Suffix for the next numbered file name; 0 means no suffix. It lives on the form, so
+    ''' numbering carries over between clicks.
+    ''' </summary>
+    Private Count As Integer
+
+    ''' <summary>
+    ''' 生成二维码
+    ''' </summary>
+    Public Shared Sub CreateQRCode(CodeString As String, PicName As String, FilePath As String)
+        Dim qrCode As QrCode '二维码
+        Dim qrImageFileName As String 'file full Path
+        Dim qrEncoder As QrEncoder '编码器
+        Dim render As GraphicsRenderer '绘图
+        Dim CodeStream As System.IO.FileStream '文件流
+
+        qrEncoder = New QrEncoder(ErrorCorrectionLevel.H)
+        qrCode = New QrCode
+        qrEncoder.TryEncode(CodeString, qrCode)
+        render = New GraphicsRenderer(New FixedModuleSize(10, QuietZoneModules.Two),
+                                      Brushes.Black,
+                                      Brushes.White)
+        If Not Directory.Exists(FilePath) Then
+            Directory.CreateDirectory(FilePath)
+        End If
+        qrImageFileName = FilePath & "\" & PicName & ".png"
+
+        ' FileMode.Create overwrites any file with this name, unlike the click handler, which
+        ' skips names already taken.
+        CodeStream = New FileStream(qrImageFileName, FileMode.Create)
+        Using CodeStream
+            render.WriteToStream(qrCode.Matrix, ImageFormat.Jpeg, CodeStream)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 生成
+    ''' </summary>
+    Private Sub btnCreate_Click(sender As Object, e As EventArgs)
+        Dim qrCode As QrCode '二维码
+        Dim QRCodeFileName As String '生成的二维码名称（包含路径）
+        Dim ImgHeight As String '图片高度
+        Dim qrEncoder As QrEncoder '编码器
+        Dim render As GraphicsRenderer '绘图
+        Dim ImgWidth As String '图片宽度
+        Dim RoundCount As Integer '轮询次数（避免循环）
+        Dim CodeStream As System.IO.FileStream '文件流
+        Dim ImgStream As System.IO.FileStream '读取文件流
+        Dim Bt As Button '按钮（用于禁用按钮）
+        Dim Config() As String '文件名格式
+        Dim ImgSize As Integer '图片尺寸
+        Dim BtDone As Button '按钮（用于启用按钮）
+
+        Me.Button1.Select()
+
+        '输入验证
+        If Me.txtContent.Text = "" Then
+            MessageBox.Show("二维码内容不能为空，请填写！", "警告", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        If Me.txtFileName.Text = "" Then
+            MessageBox.Show("文件名不能为空，请填写！", "警告", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        If Me.txtPath.Text = "" Then
+            MessageBox.Show("保存路径不能为空，请填写！", "警告", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
+        Bt = Me.btnCreate
+        Bt.Text = "正在生成....."
+        Bt.Enabled = False
+        Bt = Nothing
+        Me.picQRCode.Image = Nothing
+
+        '开始
+        qrEncoder = New QrEncoder(ErrorCorrectionLevel.H)
+        qrCode = New QrCode
+        qrEncoder.TryEncode(Me.txtContent.Text, qrCode)
+        ' The selected size must parse as an integer: pixels per module. With a two-module margin
+        ' per side, a 21-module code at size 10 is (21+4)*10 = 250 px square.
+        render = New GraphicsRenderer(New FixedModuleSize(CInt(Me.cbxSize.SelectedItem.ToString), QuietZoneModules.Two),
+                                      Brushes.Black,
+                                      Brushes.White)
+        If Not Directory.Exists(Me.txtPath.Text) Then
+            Directory.CreateDirectory(Me.txtPath.Text)
+        End If
+
+        'file config
+        If Me.Count = 0 Then
+            ' Path C:\qr, name code: Count 0 gives C:\qr\code.png and Count 3 gives
+            ' C:\qr\code3.png, with the number joined straight on.
+            QRCodeFileName = Me.txtPath.Text & "\" & Me.txtFileName.Text & ".png"
+        Else
+            Config = New String(4) {}
+            Config(0) = Me.txtPath.Text
+            Config(1) = "\"
+            Config(2) = Me.txtFileName.Text
+            Config(3) = Me.Count.ToString
+            Config(4) = ".png"
+            QRCodeFileName = String.Concat(Config)
+        End If
+
+        ' At most 1001 names are checked; if every one exists, nothing is written.
+        RoundCount = 0
+        Do
+            If Not My.Computer.FileSystem.FileExists(QRCodeFileName) Then
+                CodeStream = New FileStream(QRCodeFileName, FileMode.Create)
+                Using CodeStream
+                    render.WriteToStream(qrCode.Matrix, ImageFormat.Jpeg, CodeStream)
+                End Using
+                Exit Do
+            End If
+            ' The name is taken, so raise Count so that both this loop and later clicks move past
+            ' it.
+            Me.Count = Me.Count + 1
+            Config = New String(4) {}
+            Config(0) = Me.txtPath.Text
+            Config(1) = "\"
+            Config(2) = Me.txtFileName.Text
+            Config(3) = Me.Count.ToString
+            Config(4) = ".png"
+            QRCodeFileName = String.Concat(Config)
+            RoundCount = RoundCount + 1
+        Loop While RoundCount <= 1000
+
+        Threading.Thread.Sleep(2000)
+
+        '完成
+        If My.Computer.FileSystem.FileExists(QRCodeFileName) Then
+            MessageBox.Show("已生成", "提示", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            Me.picQRCode.Image = Nothing
+            ' Width and height are read through a stream that closes at once, before the preview
+            ' loads the file.
+            ImgStream = New FileStream(QRCodeFileName, FileMode.Open, FileAccess.Read)
+            Using ImgStream
+                Dim Img As Image = Image.FromStream(ImgStream)
+                ImgSize = Img.Width
+                ImgWidth = ImgSize.ToString
+                ImgSize = Img.Height
+                ImgHeight = ImgSize.ToString
+            End Using
+            Me.picQRCode.Width = CInt(ImgWidth)
+            Me.picQRCode.Height = CInt(ImgHeight)
+            Me.picQRCode.Image = Image.FromFile(QRCodeFileName)
+            ' Centres the box in the panel: panel 400 wide, image 250 gives X = 75; negative when
+            ' the image is larger.
+            Me.picQRCode.Location = New Point(CInt((Me.pnlPreview.Width - Me.picQRCode.Width) / 2),
+                                              CInt((Me.pnlPreview.Height - Me.picQRCode.Height) / 2))
+        Else
+            MessageBox.Show("生成失败", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+
+        ' Runs after every click, so the next click starts from a numbered name.
+        Me.Count = Me.Count + 1
+        BtDone = Me.btnCreate
+        BtDone.Text = "生成"
+        BtDone.Enabled = True
+        BtDone = Nothing
+    End Sub
+
+End Class
