@@ -19,7 +19,7 @@ Partial Public Class Form1
     ''' <param name="e"></param>
     ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_make_Click(e As Object, o As EventArgs)
+    Private Sub btn_make_Click(e As Object, o As EventArgs) Handles btn_Gen_QR.Click
         Dim size As DrawingSize
         Dim fileName As String
         Dim g As Graphics
@@ -37,62 +37,62 @@ Partial Public Class Form1
         Dim imgSize As Integer
         Dim resetButton As Button
 
-        Me.MetroLabel1.Focus()
+        Me.ml_Help.Focus()
         ' Fields are checked in order, and only the first empty one is reported.
-        If Me.txt_content.Text = "" Then
+        If Me.tb_Qr_Content.Text = "" Then
             MessageBox.Show(Global.二维码生成器.My.Resources.message5, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
-        If Me.txt_filename.Text = "" Then
+        If Me.tb_File_Name.Text = "" Then
             MessageBox.Show(Global.二维码生成器.My.Resources.message6, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
-        If Me.txt_path1.Text = "" Then
+        If Me.tb_Path_To_Save.Text = "" Then
             MessageBox.Show(Global.二维码生成器.My.Resources.message8, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
-        If Me.txt_logo.Text = "" Then
+        If Me.tb_Logo_Border_Size.Text = "" Then
             MessageBox.Show(Global.二维码生成器.My.Resources.message7, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
         ' 验证文件是否存在
-        If Not My.Computer.FileSystem.FileExists(Me.txt_logo.Text) Then
+        If Not My.Computer.FileSystem.FileExists(Me.tb_Logo_Border_Size.Text) Then
             MessageBox.Show(Global.二维码生成器.My.Resources.message9, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
 
         ' Disabled until the end of this method so a second click cannot start another run.
         ' The text and state are restored below.
-        makeButton = Me.btn_make
+        makeButton = Me.btn_Gen_QR
         makeButton.Text = Global.二维码生成器.My.Resources.message_nt
         makeButton.Enabled = False
         makeButton = Nothing
-        Me.pic_code.Image = Nothing
+        Me.pb_Generated.Image = Nothing
 
         encoder = New QrEncoder(ErrorCorrectionLevel.M)
-        qrCode = encoder.Encode(Me.txt_content.Text)
+        qrCode = encoder.Encode(Me.tb_Qr_Content.Text)
         ' With index 3 and file name "qr", the name becomes "qr3.png" after the folder and
         ' separator. With index 0 it is just "qr.png".
         If index <> 0 Then
             parts = New String(4) {}
-            parts(0) = Me.txt_path1.Text
+            parts(0) = Me.tb_Path_To_Save.Text
             parts(1) = Global.二维码生成器.My.Resources.lblRoad
-            parts(2) = Me.txt_filename.Text
+            parts(2) = Me.tb_File_Name.Text
             parts(3) = index.ToString()
             parts(4) = ".png"
             fileName = String.Concat(parts)
         Else
-            fileName = Me.txt_path1.Text & Global.二维码生成器.My.Resources.lblRoad & Me.txt_filename.Text & ".png"
+            fileName = Me.tb_Path_To_Save.Text & Global.二维码生成器.My.Resources.lblRoad & Me.tb_File_Name.Text & ".png"
         End If
 
         ' Each module is db_cellsize pixels, with a two-module quiet zone on every side. For
         ' example, 25 modules at 5 pixels give (25 + 4) * 5 = 145 pixels.
-        renderer = New GraphicsRenderer(New FixedModuleSize(CInt(Me.db_cellsize.Value.ToString()), QuietZoneModules.Two), Brushes.Black, Brushes.White)
-        size = renderer.SizeCalculation.GetSize(qrCode.Matrix.Width)
+        renderer = New GraphicsRenderer(New FixedModuleSize(CInt(Me.tb_Module_Size.Text), QuietZoneModules.Two), Brushes.Black, Brushes.White)
+        size = renderer.SizeCalculator.GetSize(qrCode.Matrix.Width)
         codeImage = New Bitmap(size.CodeWidth, size.CodeWidth)
         g = Graphics.FromImage(codeImage)
         renderer.Draw(g, qrCode.Matrix)
-        logo = Image.FromFile(Me.txt_logo.Text)
+        logo = Image.FromFile(Me.tb_Logo_Border_Size.Text)
         ' The logo is drawn at its own pixel size and centred with integer division. A logo
         ' wider than the code gets a negative offset and is clipped. Level M recovers only
         ' about 15% of the codewords, so a large logo can make the code unreadable.
@@ -109,9 +109,9 @@ Partial Public Class Form1
             End If
             index += 1
             parts = New String(4) {}
-            parts(0) = Me.txt_path1.Text
+            parts(0) = Me.tb_Path_To_Save.Text
             parts(1) = Global.二维码生成器.My.Resources.lblRoad
-            parts(2) = Me.txt_filename.Text
+            parts(2) = Me.tb_File_Name.Text
             parts(3) = index.ToString()
             parts(4) = ".png"
             fileName = String.Concat(parts)
@@ -132,20 +132,20 @@ Partial Public Class Form1
                 imgSize = img.Height
                 heightText = imgSize.ToString()
             End Using
-            Me.pic_code.Width = CInt(widthText)
-            Me.pic_code.Height = CInt(heightText)
+            Me.pb_Generated.Width = CInt(widthText)
+            Me.pb_Generated.Height = CInt(heightText)
             ' Image.FromFile keeps the file locked while the picture shows it.
-            Me.pic_code.Image = Image.FromFile(fileName)
+            Me.pb_Generated.Image = Image.FromFile(fileName)
             ' Centres the picture in the panel. An image larger than the panel gets a negative
             ' offset.
-            Me.pic_code.Location = New Point(CInt((Me.pnl_code.Width - Me.pic_code.Width) / 2), CInt((Me.pnl_code.Height - Me.pic_code.Height) / 2))
+            Me.pb_Generated.Location = New Point(CInt((Me.tab1.Width - Me.pb_Generated.Width) / 2), CInt((Me.tab1.Height - Me.pb_Generated.Height) / 2))
         Else
             MessageBox.Show(Global.二维码生成器.My.Resources.message28, Global.二维码生成器.My.Resources.message1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         ' Moves past the number just used, so the next click starts from the following name.
         index += 1
-        resetButton = Me.btn_make
+        resetButton = Me.btn_Gen_QR
         resetButton.Text = Global.二维码生成器.My.Resources.message_del
         resetButton.Enabled = True
         resetButton = Nothing
@@ -157,17 +157,17 @@ Partial Public Class Form1
     ''' <param name="e"></param>
     ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_sel1_Click(e As Object, o As EventArgs)
+    Private Sub btn_sel1_Click(e As Object, o As EventArgs) Handles btn_Choose_File.Click
         Dim result As DialogResult
         Dim path As String
-        Me.MetroLabel1.Focus()
-        Me.FolderBrowserDialog1.Description = Global.二维码生成器.My.Resources.message18
-        result = Me.FolderBrowserDialog1.ShowDialog()
+        Me.ml_Help.Focus()
+        Me.FolderBrowserDialog.Description = Global.二维码生成器.My.Resources.message18
+        result = Me.FolderBrowserDialog.ShowDialog()
         If result = DialogResult.OK Then
-            path = Me.FolderBrowserDialog1.SelectedPath
+            path = Me.FolderBrowserDialog.SelectedPath
             ' An empty selection leaves the current path unchanged.
             If path <> "" Then
-                Me.txt_path1.Text = path
+                Me.tb_Path_To_Save.Text = path
             End If
         End If
     End Sub
@@ -178,15 +178,15 @@ Partial Public Class Form1
     ''' <param name="e"></param>
     ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_logo_Click(e As Object, o As EventArgs)
+    Private Sub btn_logo_Click(e As Object, o As EventArgs) Handles btn_Share_QR.Click
         Dim result As DialogResult
         Dim path As String
-        Me.MetroLabel1.Focus()
+        Me.ml_Help.Focus()
         MessageBox.Show(Global.二维码生成器.My.Resources.message19, Global.二维码生成器.My.Resources.message1, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-        result = Me.OpenFileDialog1.ShowDialog()
+        result = Me.OpenFileDialog.ShowDialog()
         If result = DialogResult.OK Then
-            path = Me.OpenFileDialog1.FileName
-            Me.txt_logo.Text = path
+            path = Me.OpenFileDialog.FileName
+            Me.tb_Logo_Border_Size.Text = path
         End If
     End Sub
 
@@ -196,46 +196,46 @@ Partial Public Class Form1
     ''' <param name="e"></param>
     ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_open_Click(e As Object, o As EventArgs)
-        Me.MetroLabel1.Focus()
-        If Me.txt_path1.Text = "" Then
+    Private Sub btn_open_Click(e As Object, o As EventArgs) Handles btn_Copy_QR.Click
+        Me.ml_Help.Focus()
+        If Me.tb_Path_To_Save.Text = "" Then
             MessageBox.Show(Global.二维码生成器.My.Resources.message26, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
-        Process.Start(Me.txt_path1.Text)
+        Process.Start(Me.tb_Path_To_Save.Text)
     End Sub
 
-    Private Sub btn_about_Click(e As Object, o As EventArgs)
+    Private Sub btn_about_Click(e As Object, o As EventArgs) Handles ml_Help.Click
         My.Forms.frmAbout.Show()
     End Sub
 
     ''' <summary>
     ''' Saved on every change. Empty text is not stored, so the last non-empty value is kept.
     ''' </summary>
-    Private Sub txt_content_TextChanged(e As Object, o As EventArgs)
-        If Me.txt_content.Text <> "" Then
-            My.Settings.QrContent = Me.txt_content.Text
+    Private Sub txt_content_TextChanged(e As Object, o As EventArgs) Handles tb_Qr_Content.TextChanged
+        If Me.tb_Qr_Content.Text <> "" Then
+            My.Settings.QrContent = Me.tb_Qr_Content.Text
             My.Settings.Save()
         End If
     End Sub
 
-    Private Sub txt_filename_TextChanged(e As Object, o As EventArgs)
-        If Me.txt_filename.Text <> "" Then
-            My.Settings.FileName = Me.txt_filename.Text
+    Private Sub txt_filename_TextChanged(e As Object, o As EventArgs) Handles tb_File_Name.TextChanged
+        If Me.tb_File_Name.Text <> "" Then
+            My.Settings.FileName = Me.tb_File_Name.Text
             My.Settings.Save()
         End If
     End Sub
 
-    Private Sub txt_path1_TextChanged(e As Object, o As EventArgs)
-        If Me.txt_path1.Text <> "" Then
-            My.Settings.SavePath = Me.txt_path1.Text
+    Private Sub txt_path1_TextChanged(e As Object, o As EventArgs) Handles tb_Path_To_Save.TextChanged
+        If Me.tb_Path_To_Save.Text <> "" Then
+            My.Settings.SavePath = Me.tb_Path_To_Save.Text
             My.Settings.Save()
         End If
     End Sub
 
-    Private Sub txt_logo_TextChanged(e As Object, o As EventArgs)
-        If Me.txt_logo.Text <> "" Then
-            My.Settings.LogoPath = Me.txt_logo.Text
+    Private Sub txt_logo_TextChanged(e As Object, o As EventArgs) Handles tb_Logo_Border_Size.TextChanged
+        If Me.tb_Logo_Border_Size.Text <> "" Then
+            My.Settings.LogoPath = Me.tb_Logo_Border_Size.Text
             My.Settings.Save()
         End If
     End Sub

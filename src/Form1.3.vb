@@ -6,20 +6,19 @@ Imports System.Drawing.Drawing2D
 Imports DS.Api.cUtils
 Imports DS.Api.cConversion
 Imports DS.Api.helper
-Imports Gma.QrCodeNet.Encoding
 Partial Public Class Form1
     Inherits MetroFramework.Forms.MetroForm
 
-    Private Sub 生成_Click(sender As Object, e As EventArgs)
+    Private Sub 生成_Click(sender As Object, e As EventArgs) Handles btn_Read_Img.Click
         Dim dr As DialogResult
         Dim oldPath As String
         Dim newPath As String
 
-        dr = OpenFileDialog1.ShowDialog()
+        dr = OpenFileDialog.ShowDialog()
         If dr <> Windows.Forms.DialogResult.OK Then
             Exit Sub
         End If
-        oldPath = OpenFileDialog1.FileName
+        oldPath = OpenFileDialog.FileName
         ' Lowercasing lets the .jpg/.png test match any case; the lowered path is what gets logged
         ' and passed to Create2Code.
         newPath = LCase(oldPath)
@@ -28,8 +27,8 @@ Partial Public Class Form1
             MessageBox.Show("请选择生成二维码的图片！", "提示信息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        TextBox5.AppendText("选择图片：" & newPath)
-        TextBox5.ScrollToCaret()
+        tb_Custom_Content.AppendText("选择图片：" & newPath)
+        tb_Custom_Content.ScrollToCaret()
 
         ' Other files exit silently after being logged; the test finds the extension anywhere in
         ' the path, not only at its end.
@@ -41,5 +40,17 @@ Partial Public Class Form1
         End If
 
         Create2Code(newPath)
+    End Sub
+
+    ' 解析图片中的二维码，内容放进二维码内容框
+    Private Sub Create2Code(path As String)
+        Dim text As String
+
+        text = DecodeQrCode(path)
+        If text = "" Then
+            MessageBox.Show("图片中没有可识别的二维码！", "提示信息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+        tb_Qr_Content.Text = text
     End Sub
 End Class

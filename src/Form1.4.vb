@@ -88,7 +88,7 @@ Partial Public Class Form1
 
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Function GetSettingT1(settings As Object) As Object
-        Return DirectCast(settings, My.MySettings).T1
+        Return DirectCast(settings, My.MySettings).FileName
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
@@ -98,17 +98,17 @@ Partial Public Class Form1
 
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Function GetSettingT2(settings As Object) As Object
-        Return DirectCast(settings, My.MySettings).T2
+        Return DirectCast(settings, My.MySettings).SavePath
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Function GetSettingT4(settings As Object) As Object
-        Return DirectCast(settings, My.MySettings).T4
+        Return DirectCast(settings, My.MySettings).QrContent
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Function GetSettingT3(settings As Object) As Object
-        Return DirectCast(settings, My.MySettings).T3
+        Return DirectCast(settings, My.MySettings).LogoPath
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
@@ -352,7 +352,7 @@ Partial Public Class Form1
 
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Function GenerateQrCode(form As Object) As Object
-        Return DirectCast(form, Form1).rV8fEjcNnB()
+        Return DirectCast(form, Form1).btn_Gen_QR()
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
@@ -392,7 +392,7 @@ Partial Public Class Form1
     Friend Shared Function GetForm2(forms As Object) As Object
         ' My.Forms creates the default instance on first access and again after it has been
         ' disposed.
-        Return DirectCast(forms, My.MyProject.MyForms).Form2
+        Return DirectCast(forms, My.MyProject.MyForms).frmAbout
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
@@ -402,7 +402,7 @@ Partial Public Class Form1
 
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Sub SetSettingT4(settings As Object, value As Object)
-        DirectCast(settings, My.MySettings).T4 = DirectCast(value, String)
+        DirectCast(settings, My.MySettings).QrContent = DirectCast(value, String)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
@@ -414,17 +414,17 @@ Partial Public Class Form1
 
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Sub SetSettingT1(settings As Object, value As Object)
-        DirectCast(settings, My.MySettings).T1 = DirectCast(value, String)
+        DirectCast(settings, My.MySettings).FileName = DirectCast(value, String)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Sub SetSettingT2(settings As Object, value As Object)
-        DirectCast(settings, My.MySettings).T2 = DirectCast(value, String)
+        DirectCast(settings, My.MySettings).SavePath = DirectCast(value, String)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Sub SetSettingT3(settings As Object, value As Object)
-        DirectCast(settings, My.MySettings).T3 = DirectCast(value, String)
+        DirectCast(settings, My.MySettings).LogoPath = DirectCast(value, String)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
@@ -445,7 +445,7 @@ Partial Public Class Form1
 
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Function CallHelper(value As Object) As Object
-        Return kngk7FETm(value)
+        Return DecodeQrCode(value)
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class Form1
     Inherits MetroFramework.Forms.MetroForm
 
@@ -25,6 +26,8 @@ Partial Class Form1
         Me.ml_Help = New MetroFramework.Controls.MetroLink()
         Me.btn_Save_QR = New System.Windows.Forms.Button()
         Me.btn_Gen_QR = New System.Windows.Forms.Button()
+        Me.lb_File_Name = New System.Windows.Forms.Label()
+        Me.tb_File_Name = New System.Windows.Forms.TextBox()
         CType(Me.pb_Generated, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.gb_General.SuspendLayout()
         Me.tab1.SuspendLayout()
@@ -118,7 +121,7 @@ Partial Class Form1
         Me.btn_Copy_QR.Name = "btn_Copy_QR"
         Me.btn_Copy_QR.Size = New System.Drawing.Size(142, 30)
         Me.btn_Copy_QR.TabIndex = 12
-        Me.btn_Copy_QR.Text = "复制到剪切板"
+        Me.btn_Copy_QR.Text = "打开文件夹"
         Me.btn_Copy_QR.UseVisualStyleBackColor = False
         '
         'btn_Share_QR
@@ -135,7 +138,7 @@ Partial Class Form1
         Me.btn_Share_QR.Name = "btn_Share_QR"
         Me.btn_Share_QR.Size = New System.Drawing.Size(99, 30)
         Me.btn_Share_QR.TabIndex = 12
-        Me.btn_Share_QR.Text = "开始你的二维码之旅"
+        Me.btn_Share_QR.Text = "选择Logo"
         Me.btn_Share_QR.UseVisualStyleBackColor = False
         '
         'btn_Choose_File
@@ -208,6 +211,7 @@ Partial Class Form1
         Me.tb_Module_Size.Name = "tb_Module_Size"
         Me.tb_Module_Size.Size = New System.Drawing.Size(39, 25)
         Me.tb_Module_Size.TabIndex = 13
+        Me.tb_Module_Size.Text = "5"
         '
         'OpenFileDialog
         '
@@ -258,11 +262,31 @@ Partial Class Form1
         Me.btn_Gen_QR.Text = "生成二维码"
         Me.btn_Gen_QR.UseVisualStyleBackColor = False
         '
+        'lb_File_Name
+        '
+        Me.lb_File_Name.AutoSize = True
+        Me.lb_File_Name.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.lb_File_Name.Location = New System.Drawing.Point(21, 37)
+        Me.lb_File_Name.Name = "lb_File_Name"
+        Me.lb_File_Name.Size = New System.Drawing.Size(56, 17)
+        Me.lb_File_Name.TabIndex = 11
+        Me.lb_File_Name.Text = "文件名:"
+        '
+        'tb_File_Name
+        '
+        Me.tb_File_Name.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.tb_File_Name.Location = New System.Drawing.Point(79, 34)
+        Me.tb_File_Name.Name = "tb_File_Name"
+        Me.tb_File_Name.Size = New System.Drawing.Size(380, 23)
+        Me.tb_File_Name.TabIndex = 0
+        '
         'Form1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(729, 524)
+        Me.Controls.Add(Me.lb_File_Name)
+        Me.Controls.Add(Me.tb_File_Name)
         Me.Controls.Add(Me.ml_Help)
         Me.Controls.Add(Me.tb_Module_Size)
         Me.Controls.Add(Me.btn_Read_Img)
@@ -293,4 +317,27 @@ Partial Class Form1
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents tb_Logo_Border_Size As System.Windows.Forms.TextBox
+    Friend WithEvents tb_Path_To_Save As System.Windows.Forms.TextBox
+    Friend WithEvents pb_Generated As System.Windows.Forms.PictureBox
+    Friend WithEvents gb_General As System.Windows.Forms.GroupBox
+    Friend WithEvents tab1 As System.Windows.Forms.Panel
+    Friend WithEvents tb_Custom_Content As System.Windows.Forms.TextBox
+    Friend WithEvents tb_Qr_Content As System.Windows.Forms.TextBox
+    Friend WithEvents lb_Logo_Border_Size As System.Windows.Forms.Label
+    Friend WithEvents btn_Copy_QR As System.Windows.Forms.Button
+    Friend WithEvents btn_Share_QR As System.Windows.Forms.Button
+    Friend WithEvents btn_Choose_File As System.Windows.Forms.Button
+    Friend WithEvents btn_Read_Img As System.Windows.Forms.Button
+    Friend WithEvents lb_Item_Name As System.Windows.Forms.Label
+    Friend WithEvents tb_Module_Size As System.Windows.Forms.TextBox
+    Friend WithEvents lb_Qr_Module_Size As System.Windows.Forms.Label
+    Friend WithEvents cb_Gen_QRcode As System.Windows.Forms.ComboBox
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents FolderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents ml_Help As MetroFramework.Controls.MetroLink
+    Friend WithEvents btn_Save_QR As System.Windows.Forms.Button
+    Friend WithEvents btn_Gen_QR As System.Windows.Forms.Button
+    Friend WithEvents lb_File_Name As System.Windows.Forms.Label
+    Friend WithEvents tb_File_Name As System.Windows.Forms.TextBox
 End Class

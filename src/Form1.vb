@@ -37,14 +37,28 @@ Partial Public Class Form1
         ' skips names already taken.
         CodeStream = New FileStream(qrImageFileName, FileMode.Create)
         Using CodeStream
-            render.WriteToStream(qrCode.Matrix, ImageFormat.Jpeg, CodeStream)
+            render.WriteToStream(qrCode.Matrix, ImageFormat.Png, CodeStream)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' 加载：尺寸列表、上次保存的内容
+    ''' </summary>
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.cb_Gen_QRcode.Items.AddRange(New Object() {"5", "10", "15", "20"})
+        Me.cb_Gen_QRcode.SelectedIndex = 1
+        Me.tb_File_Name.Text = My.Settings.FileName
+        Me.tb_Path_To_Save.Text = My.Settings.SavePath
+        Me.tb_Logo_Border_Size.Text = My.Settings.LogoPath
+        Me.tb_Qr_Content.Text = My.Settings.QrContent
+        ' 解析日志框盖在预览图上，平时不显示
+        Me.tb_Custom_Content.Hide()
     End Sub
 
     ''' <summary>
     ''' 生成
     ''' </summary>
-    Private Sub btnCreate_Click(sender As Object, e As EventArgs)
+    Private Sub btnCreate_Click(sender As Object, e As EventArgs) Handles btn_Save_QR.Click
         Dim qrCode As QrCode '二维码
         Dim QRCodeFileName As String '生成的二维码名称（包含路径）
         Dim ImgHeight As String '图片高度
@@ -59,51 +73,51 @@ Partial Public Class Form1
         Dim ImgSize As Integer '图片尺寸
         Dim BtDone As Button '按钮（用于启用按钮）
 
-        Me.Button1.Select()
+        Me.ml_Help.Select()
 
         '输入验证
-        If Me.txtContent.Text = "" Then
+        If Me.tb_Qr_Content.Text = "" Then
             MessageBox.Show("二维码内容不能为空，请填写！", "警告", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If Me.txtFileName.Text = "" Then
+        If Me.tb_File_Name.Text = "" Then
             MessageBox.Show("文件名不能为空，请填写！", "警告", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If Me.txtPath.Text = "" Then
+        If Me.tb_Path_To_Save.Text = "" Then
             MessageBox.Show("保存路径不能为空，请填写！", "警告", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
-        Bt = Me.btnCreate
+        Bt = Me.btn_Save_QR
         Bt.Text = "正在生成....."
         Bt.Enabled = False
         Bt = Nothing
-        Me.picQRCode.Image = Nothing
+        Me.pb_Generated.Image = Nothing
 
         '开始
         qrEncoder = New QrEncoder(ErrorCorrectionLevel.H)
         qrCode = New QrCode
-        qrEncoder.TryEncode(Me.txtContent.Text, qrCode)
+        qrEncoder.TryEncode(Me.tb_Qr_Content.Text, qrCode)
         ' The selected size must parse as an integer: pixels per module. With a two-module margin
         ' per side, a 21-module code at size 10 is (21+4)*10 = 250 px square.
-        render = New GraphicsRenderer(New FixedModuleSize(CInt(Me.cbxSize.SelectedItem.ToString), QuietZoneModules.Two),
+        render = New GraphicsRenderer(New FixedModuleSize(CInt(Me.cb_Gen_QRcode.SelectedItem.ToString), QuietZoneModules.Two),
                                       Brushes.Black,
                                       Brushes.White)
-        If Not Directory.Exists(Me.txtPath.Text) Then
-            Directory.CreateDirectory(Me.txtPath.Text)
+        If Not Directory.Exists(Me.tb_Path_To_Save.Text) Then
+            Directory.CreateDirectory(Me.tb_Path_To_Save.Text)
         End If
 
         'file config
         If Me.Count = 0 Then
             ' Path C:\qr, name code: Count 0 gives C:\qr\code.png and Count 3 gives
             ' C:\qr\code3.png, with the number joined straight on.
-            QRCodeFileName = Me.txtPath.Text & "\" & Me.txtFileName.Text & ".png"
+            QRCodeFileName = Me.tb_Path_To_Save.Text & "\" & Me.tb_File_Name.Text & ".png"
         Else
             Config = New String(4) {}
-            Config(0) = Me.txtPath.Text
+            Config(0) = Me.tb_Path_To_Save.Text
             Config(1) = "\"
-            Config(2) = Me.txtFileName.Text
+            Config(2) = Me.tb_File_Name.Text
             Config(3) = Me.Count.ToString
             Config(4) = ".png"
             QRCodeFileName = String.Concat(Config)
@@ -115,7 +129,7 @@ Partial Public Class Form1
             If Not My.Computer.FileSystem.FileExists(QRCodeFileName) Then
                 CodeStream = New FileStream(QRCodeFileName, FileMode.Create)
                 Using CodeStream
-                    render.WriteToStream(qrCode.Matrix, ImageFormat.Jpeg, CodeStream)
+                    render.WriteToStream(qrCode.Matrix, ImageFormat.Png, CodeStream)
                 End Using
                 Exit Do
             End If
@@ -123,9 +137,9 @@ Partial Public Class Form1
             ' it.
             Me.Count = Me.Count + 1
             Config = New String(4) {}
-            Config(0) = Me.txtPath.Text
+            Config(0) = Me.tb_Path_To_Save.Text
             Config(1) = "\"
-            Config(2) = Me.txtFileName.Text
+            Config(2) = Me.tb_File_Name.Text
             Config(3) = Me.Count.ToString
             Config(4) = ".png"
             QRCodeFileName = String.Concat(Config)
@@ -137,7 +151,7 @@ Partial Public Class Form1
         '完成
         If My.Computer.FileSystem.FileExists(QRCodeFileName) Then
             MessageBox.Show("已生成", "提示", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-            Me.picQRCode.Image = Nothing
+            Me.pb_Generated.Image = Nothing
             ' Width and height are read through a stream that closes at once, before the preview
             ' loads the file.
             ImgStream = New FileStream(QRCodeFileName, FileMode.Open, FileAccess.Read)
@@ -148,20 +162,20 @@ Partial Public Class Form1
                 ImgSize = Img.Height
                 ImgHeight = ImgSize.ToString
             End Using
-            Me.picQRCode.Width = CInt(ImgWidth)
-            Me.picQRCode.Height = CInt(ImgHeight)
-            Me.picQRCode.Image = Image.FromFile(QRCodeFileName)
+            Me.pb_Generated.Width = CInt(ImgWidth)
+            Me.pb_Generated.Height = CInt(ImgHeight)
+            Me.pb_Generated.Image = Image.FromFile(QRCodeFileName)
             ' Centres the box in the panel: panel 400 wide, image 250 gives X = 75; negative when
             ' the image is larger.
-            Me.picQRCode.Location = New Point(CInt((Me.pnlPreview.Width - Me.picQRCode.Width) / 2),
-                                              CInt((Me.pnlPreview.Height - Me.picQRCode.Height) / 2))
+            Me.pb_Generated.Location = New Point(CInt((Me.tab1.Width - Me.pb_Generated.Width) / 2),
+                                              CInt((Me.tab1.Height - Me.pb_Generated.Height) / 2))
         Else
             MessageBox.Show("生成失败", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         ' Runs after every click, so the next click starts from a numbered name.
         Me.Count = Me.Count + 1
-        BtDone = Me.btnCreate
+        BtDone = Me.btn_Save_QR
         BtDone.Text = "生成"
         BtDone.Enabled = True
         BtDone = Nothing

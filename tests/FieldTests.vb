@@ -1,0 +1,61 @@
+Imports 二维码生成器
+
+''' <summary>Output folder, logo picture, open folder, help, and the saved fields.</summary>
+Public Class FieldTests
+    Inherits WindowTest
+
+    <Fact>
+    Public Sub ChosenFolderLandsInThePathBox()
+        Window.FolderBrowserDialog.SelectedPath = IO.Path.GetTempPath()
+        Answering(Sub() Window.btn_Choose_File.PerformClick())
+        Assert.Equal(IO.Path.GetTempPath(), Window.tb_Path_To_Save.Text)
+        Assert.Equal("请选择二维码保存的文件夹", Window.FolderBrowserDialog.Description)
+    End Sub
+
+    <Fact>
+    Public Sub ChosenLogoLandsInTheLogoBoxAfterTheHint()
+        Dim logo As String = IO.Path.Combine(Root, "logo.png")
+        IO.File.WriteAllBytes(logo, New Byte() {})
+        Window.OpenFileDialog.FileName = logo
+        Dim shown = Answering(Sub() Window.btn_Share_QR.PerformClick())
+        Assert.Equal({"提示:请选择放在二维码中间的Logo图片", "选择图片:"}, shown)
+        Assert.Equal(logo, Window.tb_Logo_Border_Size.Text)
+        Assert.Equal("选择Logo", Window.btn_Share_QR.Text)
+    End Sub
+
+    <Fact>
+    Public Sub OpenFolderWithNoFolderWarns()
+        Window.tb_Path_To_Save.Text = ""
+        Assert.Equal({"警告:保存路径不能为空，请先选择文件夹！"}, Answering(Sub() Window.btn_Copy_QR.PerformClick()))
+        Assert.Equal("打开文件夹", Window.btn_Copy_QR.Text)
+    End Sub
+
+    <Fact>
+    Public Sub HelpShowsTheAboutFormWithTitleAndVersion()
+        Window.ml_Help.PerformClick()
+        Dim about As frmAbout = Application.OpenForms.OfType(Of frmAbout)().Single()
+        Assert.True(about.Visible)
+        Assert.Equal("二维码生成器 " & GetType(Form1).Assembly.GetName().Version.ToString(), about.lb_About.Text)
+        about.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TypedFieldsComeBackAtTheNextStart()
+        Window.tb_Qr_Content.Text = "saved content " & Folder
+        Window.tb_File_Name.Text = "saved name"
+        Window.tb_Path_To_Save.Text = Folder
+        Window.tb_Logo_Border_Size.Text = Folder & ".png"
+        Window.tb_File_Name.Text = ""
+
+        Using nextStart As New Form1()
+            nextStart.Show()
+            Assert.Equal("saved content " & Folder, nextStart.tb_Qr_Content.Text)
+            Assert.Equal("saved name", nextStart.tb_File_Name.Text)
+            Assert.Equal(Folder, nextStart.tb_Path_To_Save.Text)
+            Assert.Equal(Folder & ".png", nextStart.tb_Logo_Border_Size.Text)
+        End Using
+        Dim settings As Object = Form1.GetSettings()
+        Assert.Equal({"saved name", Folder, Folder & ".png", "saved content " & Folder},
+                     {Form1.GetSettingT1(settings), Form1.GetSettingT2(settings), Form1.GetSettingT3(settings), Form1.GetSettingT4(settings)})
+    End Sub
+End Class
