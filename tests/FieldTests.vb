@@ -42,7 +42,7 @@ Public Class FieldTests
     <Fact>
     Public Sub TypedFieldsComeBackAtTheNextStart()
         Window.tb_Qr_Content.Text = "saved content " & Folder
-        Window.tb_File_Name.Text = "saved name"
+        Window.tb_File_Name.Text = IO.Path.GetFileName(Root)
         Window.tb_Path_To_Save.Text = Folder
         Window.tb_Logo_Border_Size.Text = Folder & ".png"
         Window.tb_File_Name.Text = ""
@@ -50,12 +50,12 @@ Public Class FieldTests
         Using nextStart As New Form1()
             nextStart.Show()
             Assert.Equal("saved content " & Folder, nextStart.tb_Qr_Content.Text)
-            Assert.Equal("saved name", nextStart.tb_File_Name.Text)
+            Assert.Equal(IO.Path.GetFileName(Root), nextStart.tb_File_Name.Text)
             Assert.Equal(Folder, nextStart.tb_Path_To_Save.Text)
             Assert.Equal(Folder & ".png", nextStart.tb_Logo_Border_Size.Text)
         End Using
         Dim settings As Object = Form1.GetSettings()
-        Assert.Equal({"saved name", Folder, Folder & ".png", "saved content " & Folder},
+        Assert.Equal({IO.Path.GetFileName(Root), Folder, Folder & ".png", "saved content " & Folder},
                      {Form1.GetSettingT1(settings), Form1.GetSettingT2(settings), Form1.GetSettingT3(settings), Form1.GetSettingT4(settings)})
     End Sub
 End Class

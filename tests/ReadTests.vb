@@ -26,8 +26,7 @@ Public Class ReadTests
         End Using
         Window.tb_Qr_Content.Text = "kept"
         Dim shown = ReadPicture(blank)
-        Assert.Equal(3, shown.Count)
-        Assert.StartsWith("提示信息:", shown(2))
+        Assert.Equal({"选择图片:", "二维码生成器:确定生成二维码？", "提示信息:图片中没有可识别的二维码！"}, shown)
         Assert.Equal("kept", Window.tb_Qr_Content.Text)
     End Sub
 
@@ -37,7 +36,7 @@ Public Class ReadTests
         IO.File.WriteAllBytes(other, New Byte() {})
         Window.tb_Qr_Content.Text = "kept"
         Dim shown = ReadPicture(other)
-        Assert.Single(shown)
+        Assert.Equal({"选择图片:"}, shown)
         Assert.Equal("kept", Window.tb_Qr_Content.Text)
     End Sub
 End Class
