@@ -67,88 +67,96 @@ Partial Public Class Form1
         makeButton.Text = Global.二维码生成器.My.Resources.message_nt
         makeButton.Enabled = False
         makeButton = Nothing
-        Me.pb_Generated.Image = Nothing
+        Try
+            If Me.pb_Generated.Image IsNot Nothing Then Me.pb_Generated.Image.Dispose()
+            Me.pb_Generated.Image = Nothing
 
-        encoder = New QrEncoder(ErrorCorrectionLevel.M)
-        qrCode = encoder.Encode(Me.tb_Qr_Content.Text)
-        ' With index 3 and file name "qr", the name becomes "qr3.png" after the folder and
-        ' separator. With index 0 it is just "qr.png".
-        If index <> 0 Then
-            parts = New String(4) {}
-            parts(0) = Me.tb_Path_To_Save.Text
-            parts(1) = Global.二维码生成器.My.Resources.lblRoad
-            parts(2) = Me.tb_File_Name.Text
-            parts(3) = index.ToString()
-            parts(4) = ".png"
-            fileName = String.Concat(parts)
-        Else
-            fileName = Me.tb_Path_To_Save.Text & Global.二维码生成器.My.Resources.lblRoad & Me.tb_File_Name.Text & ".png"
-        End If
-
-        ' Each module is db_cellsize pixels, with a two-module quiet zone on every side. For
-        ' example, 25 modules at 5 pixels give (25 + 4) * 5 = 145 pixels.
-        renderer = New GraphicsRenderer(New FixedModuleSize(CInt(Me.tb_Module_Size.Text), QuietZoneModules.Two), Brushes.Black, Brushes.White)
-        size = renderer.SizeCalculator.GetSize(qrCode.Matrix.Width)
-        codeImage = New Bitmap(size.CodeWidth, size.CodeWidth)
-        g = Graphics.FromImage(codeImage)
-        renderer.Draw(g, qrCode.Matrix)
-        logo = Image.FromFile(Me.tb_Logo_Border_Size.Text)
-        ' The logo is drawn at its own pixel size and centred with integer division. A logo
-        ' wider than the code gets a negative offset and is clipped. Level M recovers only
-        ' about 15% of the codewords, so a large logo can make the code unreadable.
-        logoPos = New Point((codeImage.Width - logo.Width) \ 2, (codeImage.Height - logo.Height) \ 2)
-        g.DrawImage(logo, logoPos.X, logoPos.Y, logo.Width, logo.Height)
-
-        tries = 0
-        ' Saves at the first candidate name that does not exist, stepping index up each time.
-        ' At most 1001 names are checked. If all are taken, nothing is saved here.
-        Do
-            If Not My.Computer.FileSystem.FileExists(fileName) Then
-                codeImage.Save(fileName, ImageFormat.Png)
-                Exit Do
+            encoder = New QrEncoder(ErrorCorrectionLevel.M)
+            qrCode = encoder.Encode(Me.tb_Qr_Content.Text)
+            ' With index 3 and file name "qr", the name becomes "qr3.png" after the folder and
+            ' separator. With index 0 it is just "qr.png".
+            If index <> 0 Then
+                parts = New String(4) {}
+                parts(0) = Me.tb_Path_To_Save.Text
+                parts(1) = Global.二维码生成器.My.Resources.lblRoad
+                parts(2) = Me.tb_File_Name.Text
+                parts(3) = index.ToString()
+                parts(4) = ".png"
+                fileName = String.Concat(parts)
+            Else
+                fileName = Me.tb_Path_To_Save.Text & Global.二维码生成器.My.Resources.lblRoad & Me.tb_File_Name.Text & ".png"
             End If
+
+            ' Each module is db_cellsize pixels, with a two-module quiet zone on every side. For
+            ' example, 25 modules at 5 pixels give (25 + 4) * 5 = 145 pixels.
+            renderer = New GraphicsRenderer(New FixedModuleSize(CInt(Me.tb_Module_Size.Text), QuietZoneModules.Two), Brushes.Black, Brushes.White)
+            size = renderer.SizeCalculator.GetSize(qrCode.Matrix.Width)
+            codeImage = New Bitmap(size.CodeWidth, size.CodeWidth)
+            g = Graphics.FromImage(codeImage)
+            renderer.Draw(g, qrCode.Matrix)
+            logo = Image.FromFile(Me.tb_Logo_Border_Size.Text)
+            ' The logo is drawn at its own pixel size and centred with integer division. A logo
+            ' wider than the code gets a negative offset and is clipped. Level M recovers only
+            ' about 15% of the codewords, so a large logo can make the code unreadable.
+            logoPos = New Point((codeImage.Width - logo.Width) \ 2, (codeImage.Height - logo.Height) \ 2)
+            g.DrawImage(logo, logoPos.X, logoPos.Y, logo.Width, logo.Height)
+            g.Dispose()
+            logo.Dispose()
+
+            tries = 0
+            ' Saves at the first candidate name that does not exist, stepping index up each time.
+            ' At most 1001 names are checked. If all are taken, nothing is saved here.
+            Do
+                If Not My.Computer.FileSystem.FileExists(fileName) Then
+                    codeImage.Save(fileName, ImageFormat.Png)
+                    Exit Do
+                End If
+                index += 1
+                parts = New String(4) {}
+                parts(0) = Me.tb_Path_To_Save.Text
+                parts(1) = Global.二维码生成器.My.Resources.lblRoad
+                parts(2) = Me.tb_File_Name.Text
+                parts(3) = index.ToString()
+                parts(4) = ".png"
+                fileName = String.Concat(parts)
+                tries += 1
+            Loop While tries <= 1000
+            codeImage.Dispose()
+
+            ' Blocks the UI thread for two seconds, and the form does not respond meanwhile.
+            Threading.Thread.Sleep(2000)
+
+            If tries <= 1000 AndAlso My.Computer.FileSystem.FileExists(fileName) Then
+                MessageBox.Show(Global.二维码生成器.My.Resources.message2, Global.二维码生成器.My.Resources.message1, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                ' The size is read through a stream that is closed at End Using, so this read
+                ' leaves no handle open.
+                Using fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
+                    Dim img As Image = Image.FromStream(fs)
+                    imgSize = img.Width
+                    widthText = imgSize.ToString()
+                    imgSize = img.Height
+                    heightText = imgSize.ToString()
+                    img.Dispose()
+                End Using
+                Me.pb_Generated.Width = CInt(widthText)
+                Me.pb_Generated.Height = CInt(heightText)
+                ' Image.FromFile keeps the file locked while the picture shows it.
+                Me.pb_Generated.Image = Image.FromFile(fileName)
+                ' Centres the picture in the panel. An image larger than the panel gets a negative
+                ' offset.
+                Me.pb_Generated.Location = New Point(CInt((Me.tab1.Width - Me.pb_Generated.Width) / 2), CInt((Me.tab1.Height - Me.pb_Generated.Height) / 2))
+            Else
+                MessageBox.Show(Global.二维码生成器.My.Resources.message28, Global.二维码生成器.My.Resources.message1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+
+            ' Moves past the number just used, so the next click starts from the following name.
             index += 1
-            parts = New String(4) {}
-            parts(0) = Me.tb_Path_To_Save.Text
-            parts(1) = Global.二维码生成器.My.Resources.lblRoad
-            parts(2) = Me.tb_File_Name.Text
-            parts(3) = index.ToString()
-            parts(4) = ".png"
-            fileName = String.Concat(parts)
-            tries += 1
-        Loop While tries <= 1000
-
-        ' Blocks the UI thread for two seconds, and the form does not respond meanwhile.
-        Threading.Thread.Sleep(2000)
-
-        If My.Computer.FileSystem.FileExists(fileName) Then
-            MessageBox.Show(Global.二维码生成器.My.Resources.message2, Global.二维码生成器.My.Resources.message1, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-            ' The size is read through a stream that is closed at End Using, so this read
-            ' leaves no handle open.
-            Using fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
-                Dim img As Image = Image.FromStream(fs)
-                imgSize = img.Width
-                widthText = imgSize.ToString()
-                imgSize = img.Height
-                heightText = imgSize.ToString()
-            End Using
-            Me.pb_Generated.Width = CInt(widthText)
-            Me.pb_Generated.Height = CInt(heightText)
-            ' Image.FromFile keeps the file locked while the picture shows it.
-            Me.pb_Generated.Image = Image.FromFile(fileName)
-            ' Centres the picture in the panel. An image larger than the panel gets a negative
-            ' offset.
-            Me.pb_Generated.Location = New Point(CInt((Me.tab1.Width - Me.pb_Generated.Width) / 2), CInt((Me.tab1.Height - Me.pb_Generated.Height) / 2))
-        Else
-            MessageBox.Show(Global.二维码生成器.My.Resources.message28, Global.二维码生成器.My.Resources.message1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-        End If
-
-        ' Moves past the number just used, so the next click starts from the following name.
-        index += 1
-        resetButton = Me.btn_Gen_QR
-        resetButton.Text = Global.二维码生成器.My.Resources.message_del
-        resetButton.Enabled = True
-        resetButton = Nothing
+        Finally
+            resetButton = Me.btn_Gen_QR
+            resetButton.Text = Global.二维码生成器.My.Resources.message_del
+            resetButton.Enabled = True
+            resetButton = Nothing
+        End Try
     End Sub
 
     ''' <summary>
@@ -252,6 +260,7 @@ Partial Public Class Form1
         reader.Options.CharacterSet = "UTF-8"
         Dim bmp As New Bitmap(CStr(e))
         Dim result As ZXing.Result = reader.Decode(bmp)
+        bmp.Dispose()
         If result Is Nothing Then
             Return ""
         End If

@@ -24,7 +24,10 @@ Partial Public Class Form1
 
         qrEncoder = New QrEncoder(ErrorCorrectionLevel.H)
         qrCode = New QrCode
-        qrEncoder.TryEncode(CodeString, qrCode)
+        If Not qrEncoder.TryEncode(CodeString, qrCode) Then
+            MessageBox.Show("生成失败", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
         render = New GraphicsRenderer(New FixedModuleSize(10, QuietZoneModules.Two),
                                       Brushes.Black,
                                       Brushes.White)
@@ -93,92 +96,100 @@ Partial Public Class Form1
         Bt.Text = "正在生成....."
         Bt.Enabled = False
         Bt = Nothing
-        Me.pb_Generated.Image = Nothing
-
-        '开始
-        qrEncoder = New QrEncoder(ErrorCorrectionLevel.H)
-        qrCode = New QrCode
-        qrEncoder.TryEncode(Me.tb_Qr_Content.Text, qrCode)
-        ' The selected size must parse as an integer: pixels per module. With a two-module margin
-        ' per side, a 21-module code at size 10 is (21+4)*10 = 250 px square.
-        render = New GraphicsRenderer(New FixedModuleSize(CInt(Me.cb_Gen_QRcode.SelectedItem.ToString), QuietZoneModules.Two),
-                                      Brushes.Black,
-                                      Brushes.White)
-        If Not Directory.Exists(Me.tb_Path_To_Save.Text) Then
-            Directory.CreateDirectory(Me.tb_Path_To_Save.Text)
-        End If
-
-        'file config
-        If Me.Count = 0 Then
-            ' Path C:\qr, name code: Count 0 gives C:\qr\code.png and Count 3 gives
-            ' C:\qr\code3.png, with the number joined straight on.
-            QRCodeFileName = Me.tb_Path_To_Save.Text & "\" & Me.tb_File_Name.Text & ".png"
-        Else
-            Config = New String(4) {}
-            Config(0) = Me.tb_Path_To_Save.Text
-            Config(1) = "\"
-            Config(2) = Me.tb_File_Name.Text
-            Config(3) = Me.Count.ToString
-            Config(4) = ".png"
-            QRCodeFileName = String.Concat(Config)
-        End If
-
-        ' At most 1001 names are checked; if every one exists, nothing is written.
-        RoundCount = 0
-        Do
-            If Not My.Computer.FileSystem.FileExists(QRCodeFileName) Then
-                CodeStream = New FileStream(QRCodeFileName, FileMode.Create)
-                Using CodeStream
-                    render.WriteToStream(qrCode.Matrix, ImageFormat.Png, CodeStream)
-                End Using
-                Exit Do
-            End If
-            ' The name is taken, so raise Count so that both this loop and later clicks move past
-            ' it.
-            Me.Count = Me.Count + 1
-            Config = New String(4) {}
-            Config(0) = Me.tb_Path_To_Save.Text
-            Config(1) = "\"
-            Config(2) = Me.tb_File_Name.Text
-            Config(3) = Me.Count.ToString
-            Config(4) = ".png"
-            QRCodeFileName = String.Concat(Config)
-            RoundCount = RoundCount + 1
-        Loop While RoundCount <= 1000
-
-        Threading.Thread.Sleep(2000)
-
-        '完成
-        If My.Computer.FileSystem.FileExists(QRCodeFileName) Then
-            MessageBox.Show("已生成", "提示", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+        Try
+            If Me.pb_Generated.Image IsNot Nothing Then Me.pb_Generated.Image.Dispose()
             Me.pb_Generated.Image = Nothing
-            ' Width and height are read through a stream that closes at once, before the preview
-            ' loads the file.
-            ImgStream = New FileStream(QRCodeFileName, FileMode.Open, FileAccess.Read)
-            Using ImgStream
-                Dim Img As Image = Image.FromStream(ImgStream)
-                ImgSize = Img.Width
-                ImgWidth = ImgSize.ToString
-                ImgSize = Img.Height
-                ImgHeight = ImgSize.ToString
-            End Using
-            Me.pb_Generated.Width = CInt(ImgWidth)
-            Me.pb_Generated.Height = CInt(ImgHeight)
-            Me.pb_Generated.Image = Image.FromFile(QRCodeFileName)
-            ' Centres the box in the panel: panel 400 wide, image 250 gives X = 75; negative when
-            ' the image is larger.
-            Me.pb_Generated.Location = New Point(CInt((Me.tab1.Width - Me.pb_Generated.Width) / 2),
-                                              CInt((Me.tab1.Height - Me.pb_Generated.Height) / 2))
-        Else
-            MessageBox.Show("生成失败", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-        End If
 
-        ' Runs after every click, so the next click starts from a numbered name.
-        Me.Count = Me.Count + 1
-        BtDone = Me.btn_Save_QR
-        BtDone.Text = "生成"
-        BtDone.Enabled = True
-        BtDone = Nothing
+            '开始
+            qrEncoder = New QrEncoder(ErrorCorrectionLevel.H)
+            qrCode = New QrCode
+            If Not qrEncoder.TryEncode(Me.tb_Qr_Content.Text, qrCode) Then
+                MessageBox.Show("生成失败", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
+            ' The selected size must parse as an integer: pixels per module. With a two-module margin
+            ' per side, a 21-module code at size 10 is (21+4)*10 = 250 px square.
+            render = New GraphicsRenderer(New FixedModuleSize(CInt(Me.cb_Gen_QRcode.SelectedItem.ToString), QuietZoneModules.Two),
+                                          Brushes.Black,
+                                          Brushes.White)
+            If Not Directory.Exists(Me.tb_Path_To_Save.Text) Then
+                Directory.CreateDirectory(Me.tb_Path_To_Save.Text)
+            End If
+
+            'file config
+            If Me.Count = 0 Then
+                ' Path C:\qr, name code: Count 0 gives C:\qr\code.png and Count 3 gives
+                ' C:\qr\code3.png, with the number joined straight on.
+                QRCodeFileName = Me.tb_Path_To_Save.Text & "\" & Me.tb_File_Name.Text & ".png"
+            Else
+                Config = New String(4) {}
+                Config(0) = Me.tb_Path_To_Save.Text
+                Config(1) = "\"
+                Config(2) = Me.tb_File_Name.Text
+                Config(3) = Me.Count.ToString
+                Config(4) = ".png"
+                QRCodeFileName = String.Concat(Config)
+            End If
+
+            ' At most 1001 names are checked; if every one exists, nothing is written.
+            RoundCount = 0
+            Do
+                If Not My.Computer.FileSystem.FileExists(QRCodeFileName) Then
+                    CodeStream = New FileStream(QRCodeFileName, FileMode.Create)
+                    Using CodeStream
+                        render.WriteToStream(qrCode.Matrix, ImageFormat.Png, CodeStream)
+                    End Using
+                    Exit Do
+                End If
+                ' The name is taken, so raise Count so that both this loop and later clicks move past
+                ' it.
+                Me.Count = Me.Count + 1
+                Config = New String(4) {}
+                Config(0) = Me.tb_Path_To_Save.Text
+                Config(1) = "\"
+                Config(2) = Me.tb_File_Name.Text
+                Config(3) = Me.Count.ToString
+                Config(4) = ".png"
+                QRCodeFileName = String.Concat(Config)
+                RoundCount = RoundCount + 1
+            Loop While RoundCount <= 1000
+
+            Threading.Thread.Sleep(2000)
+
+            '完成
+            If RoundCount <= 1000 AndAlso My.Computer.FileSystem.FileExists(QRCodeFileName) Then
+                MessageBox.Show("已生成", "提示", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                Me.pb_Generated.Image = Nothing
+                ' Width and height are read through a stream that closes at once, before the preview
+                ' loads the file.
+                ImgStream = New FileStream(QRCodeFileName, FileMode.Open, FileAccess.Read)
+                Using ImgStream
+                    Dim Img As Image = Image.FromStream(ImgStream)
+                    ImgSize = Img.Width
+                    ImgWidth = ImgSize.ToString
+                    ImgSize = Img.Height
+                    ImgHeight = ImgSize.ToString
+                Img.Dispose()
+                End Using
+                Me.pb_Generated.Width = CInt(ImgWidth)
+                Me.pb_Generated.Height = CInt(ImgHeight)
+                Me.pb_Generated.Image = Image.FromFile(QRCodeFileName)
+                ' Centres the box in the panel: panel 400 wide, image 250 gives X = 75; negative when
+                ' the image is larger.
+                Me.pb_Generated.Location = New Point(CInt((Me.tab1.Width - Me.pb_Generated.Width) / 2),
+                                                  CInt((Me.tab1.Height - Me.pb_Generated.Height) / 2))
+            Else
+                MessageBox.Show("生成失败", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+
+            ' Runs after every click, so the next click starts from a numbered name.
+            Me.Count = Me.Count + 1
+        Finally
+            BtDone = Me.btn_Save_QR
+            BtDone.Text = "生成"
+            BtDone.Enabled = True
+            BtDone = Nothing
+        End Try
     End Sub
 
 End Class

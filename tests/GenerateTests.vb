@@ -35,6 +35,18 @@ Public Class GenerateTests
     End Sub
 
     <Fact>
+    Public Sub SaveFileThatFailsSaysSoAndFreesTheButton()
+        Fill(New String("a"c, 3000), "long")
+        Assert.Equal({"提示:生成失败"}, Answering(Sub() Window.btn_Save_QR.PerformClick()))
+        Assert.False(IO.File.Exists(Written("long")))
+        IO.File.WriteAllBytes(Folder, New Byte() {})
+        Fill("content", "name")
+        Assert.Throws(Of IO.IOException)(Sub() Window.btn_Save_QR.PerformClick())
+        Assert.True(Window.btn_Save_QR.Enabled)
+        Assert.Equal("生成", Window.btn_Save_QR.Text)
+    End Sub
+
+    <Fact>
     Public Sub GenerateWithLogoWritesAReadablePngWithTheLogoInTheMiddle()
         Dim logo As String = IO.Path.Combine(Root, "logo.png")
         Using picture As New Bitmap(12, 12)
@@ -74,6 +86,8 @@ Public Class GenerateTests
         Form1.CreateQRCode("first", "shared", Folder)
         Form1.CreateQRCode("second", "shared", Folder)
         Assert.True(IO.Directory.Exists(Folder))
+        Assert.Equal("second", ReadPng(Written("shared")))
+        Assert.Equal({"提示:生成失败"}, Answering(Sub() Form1.CreateQRCode(New String("a"c, 3000), "shared", Folder)))
         Assert.Equal("second", ReadPng(Written("shared")))
     End Sub
 End Class
