@@ -169,7 +169,7 @@ Partial Public Class Form1
                     ImgWidth = ImgSize.ToString
                     ImgSize = Img.Height
                     ImgHeight = ImgSize.ToString
-                Img.Dispose()
+                    Img.Dispose()
                 End Using
                 Me.pb_Generated.Width = CInt(ImgWidth)
                 Me.pb_Generated.Height = CInt(ImgHeight)
