@@ -5,22 +5,22 @@ Partial Class Form1
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
-        Me.tb_Logo_Border_Size = New System.Windows.Forms.TextBox()
+        Me.tb_Logo_Path = New System.Windows.Forms.TextBox()
         Me.tb_Path_To_Save = New System.Windows.Forms.TextBox()
         Me.pb_Generated = New System.Windows.Forms.PictureBox()
         Me.gb_General = New System.Windows.Forms.GroupBox()
-        Me.tab1 = New System.Windows.Forms.Panel()
-        Me.tb_Custom_Content = New System.Windows.Forms.TextBox()
+        Me.pnl_Preview = New System.Windows.Forms.Panel()
+        Me.tb_Read_Log = New System.Windows.Forms.TextBox()
         Me.tb_Qr_Content = New System.Windows.Forms.TextBox()
         Me.lb_Logo_Border_Size = New System.Windows.Forms.Label()
-        Me.btn_Copy_QR = New System.Windows.Forms.Button()
-        Me.btn_Share_QR = New System.Windows.Forms.Button()
-        Me.btn_Choose_File = New System.Windows.Forms.Button()
+        Me.btn_Open_Folder = New System.Windows.Forms.Button()
+        Me.btn_Choose_Logo = New System.Windows.Forms.Button()
+        Me.btn_Choose_Folder = New System.Windows.Forms.Button()
         Me.btn_Read_Img = New System.Windows.Forms.Button()
         Me.lb_Item_Name = New System.Windows.Forms.Label()
         Me.tb_Module_Size = New System.Windows.Forms.TextBox()
         Me.lb_Qr_Module_Size = New System.Windows.Forms.Label()
-        Me.cb_Gen_QRcode = New System.Windows.Forms.ComboBox()
+        Me.cb_Module_Size = New System.Windows.Forms.ComboBox()
         Me.OpenFileDialog = New System.Windows.Forms.OpenFileDialog()
         Me.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog()
         Me.ml_Help = New MetroFramework.Controls.MetroLink()
@@ -30,16 +30,16 @@ Partial Class Form1
         Me.tb_File_Name = New System.Windows.Forms.TextBox()
         CType(Me.pb_Generated, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.gb_General.SuspendLayout()
-        Me.tab1.SuspendLayout()
+        Me.pnl_Preview.SuspendLayout()
         Me.SuspendLayout()
         '
-        'tb_Logo_Border_Size
+        'tb_Logo_Path
         '
-        Me.tb_Logo_Border_Size.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.tb_Logo_Border_Size.Location = New System.Drawing.Point(251, 66)
-        Me.tb_Logo_Border_Size.Name = "tb_Logo_Border_Size"
-        Me.tb_Logo_Border_Size.Size = New System.Drawing.Size(90, 23)
-        Me.tb_Logo_Border_Size.TabIndex = 1
+        Me.tb_Logo_Path.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.tb_Logo_Path.Location = New System.Drawing.Point(251, 66)
+        Me.tb_Logo_Path.Name = "tb_Logo_Path"
+        Me.tb_Logo_Path.Size = New System.Drawing.Size(90, 23)
+        Me.tb_Logo_Path.TabIndex = 1
         '
         'tb_Path_To_Save
         '
@@ -60,7 +60,7 @@ Partial Class Form1
         '
         'gb_General
         '
-        Me.gb_General.Controls.Add(Me.tab1)
+        Me.gb_General.Controls.Add(Me.pnl_Preview)
         Me.gb_General.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.gb_General.Location = New System.Drawing.Point(23, 169)
         Me.gb_General.Name = "gb_General"
@@ -69,25 +69,25 @@ Partial Class Form1
         Me.gb_General.TabStop = False
         Me.gb_General.Text = "常规二维码"
         '
-        'tab1
+        'pnl_Preview
         '
-        Me.tab1.AutoScroll = True
-        Me.tab1.Controls.Add(Me.tb_Custom_Content)
-        Me.tab1.Controls.Add(Me.pb_Generated)
-        Me.tab1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.tab1.Location = New System.Drawing.Point(3, 19)
-        Me.tab1.Name = "tab1"
-        Me.tab1.Size = New System.Drawing.Size(680, 310)
-        Me.tab1.TabIndex = 11
+        Me.pnl_Preview.AutoScroll = True
+        Me.pnl_Preview.Controls.Add(Me.tb_Read_Log)
+        Me.pnl_Preview.Controls.Add(Me.pb_Generated)
+        Me.pnl_Preview.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnl_Preview.Location = New System.Drawing.Point(3, 19)
+        Me.pnl_Preview.Name = "pnl_Preview"
+        Me.pnl_Preview.Size = New System.Drawing.Size(680, 310)
+        Me.pnl_Preview.TabIndex = 11
         '
-        'tb_Custom_Content
+        'tb_Read_Log
         '
-        Me.tb_Custom_Content.BackColor = System.Drawing.SystemColors.Control
-        Me.tb_Custom_Content.Location = New System.Drawing.Point(3, 3)
-        Me.tb_Custom_Content.Multiline = True
-        Me.tb_Custom_Content.Name = "tb_Custom_Content"
-        Me.tb_Custom_Content.Size = New System.Drawing.Size(674, 304)
-        Me.tb_Custom_Content.TabIndex = 15
+        Me.tb_Read_Log.BackColor = System.Drawing.SystemColors.Control
+        Me.tb_Read_Log.Location = New System.Drawing.Point(3, 3)
+        Me.tb_Read_Log.Multiline = True
+        Me.tb_Read_Log.Name = "tb_Read_Log"
+        Me.tb_Read_Log.Size = New System.Drawing.Size(674, 304)
+        Me.tb_Read_Log.TabIndex = 15
         '
         'tb_Qr_Content
         '
@@ -107,56 +107,56 @@ Partial Class Form1
         Me.lb_Logo_Border_Size.TabIndex = 11
         Me.lb_Logo_Border_Size.Text = "边距:  "
         '
-        'btn_Copy_QR
+        'btn_Open_Folder
         '
-        Me.btn_Copy_QR.AutoSize = True
-        Me.btn_Copy_QR.BackColor = System.Drawing.Color.White
-        Me.btn_Copy_QR.FlatAppearance.BorderColor = System.Drawing.Color.Silver
-        Me.btn_Copy_QR.FlatAppearance.MouseDownBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.btn_Copy_QR.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.btn_Copy_QR.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btn_Copy_QR.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.btn_Copy_QR.ForeColor = System.Drawing.Color.Black
-        Me.btn_Copy_QR.Location = New System.Drawing.Point(567, 63)
-        Me.btn_Copy_QR.Name = "btn_Copy_QR"
-        Me.btn_Copy_QR.Size = New System.Drawing.Size(142, 30)
-        Me.btn_Copy_QR.TabIndex = 12
-        Me.btn_Copy_QR.Text = "打开文件夹"
-        Me.btn_Copy_QR.UseVisualStyleBackColor = False
+        Me.btn_Open_Folder.AutoSize = True
+        Me.btn_Open_Folder.BackColor = System.Drawing.Color.White
+        Me.btn_Open_Folder.FlatAppearance.BorderColor = System.Drawing.Color.Silver
+        Me.btn_Open_Folder.FlatAppearance.MouseDownBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.btn_Open_Folder.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.btn_Open_Folder.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_Open_Folder.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.btn_Open_Folder.ForeColor = System.Drawing.Color.Black
+        Me.btn_Open_Folder.Location = New System.Drawing.Point(567, 63)
+        Me.btn_Open_Folder.Name = "btn_Open_Folder"
+        Me.btn_Open_Folder.Size = New System.Drawing.Size(142, 30)
+        Me.btn_Open_Folder.TabIndex = 12
+        Me.btn_Open_Folder.Text = "打开文件夹"
+        Me.btn_Open_Folder.UseVisualStyleBackColor = False
         '
-        'btn_Share_QR
+        'btn_Choose_Logo
         '
-        Me.btn_Share_QR.AutoSize = True
-        Me.btn_Share_QR.BackColor = System.Drawing.Color.White
-        Me.btn_Share_QR.FlatAppearance.BorderColor = System.Drawing.Color.Silver
-        Me.btn_Share_QR.FlatAppearance.MouseDownBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.btn_Share_QR.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.btn_Share_QR.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btn_Share_QR.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.btn_Share_QR.ForeColor = System.Drawing.Color.Black
-        Me.btn_Share_QR.Location = New System.Drawing.Point(465, 63)
-        Me.btn_Share_QR.Name = "btn_Share_QR"
-        Me.btn_Share_QR.Size = New System.Drawing.Size(99, 30)
-        Me.btn_Share_QR.TabIndex = 12
-        Me.btn_Share_QR.Text = "选择Logo"
-        Me.btn_Share_QR.UseVisualStyleBackColor = False
+        Me.btn_Choose_Logo.AutoSize = True
+        Me.btn_Choose_Logo.BackColor = System.Drawing.Color.White
+        Me.btn_Choose_Logo.FlatAppearance.BorderColor = System.Drawing.Color.Silver
+        Me.btn_Choose_Logo.FlatAppearance.MouseDownBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.btn_Choose_Logo.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.btn_Choose_Logo.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_Choose_Logo.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.btn_Choose_Logo.ForeColor = System.Drawing.Color.Black
+        Me.btn_Choose_Logo.Location = New System.Drawing.Point(465, 63)
+        Me.btn_Choose_Logo.Name = "btn_Choose_Logo"
+        Me.btn_Choose_Logo.Size = New System.Drawing.Size(99, 30)
+        Me.btn_Choose_Logo.TabIndex = 12
+        Me.btn_Choose_Logo.Text = "选择Logo"
+        Me.btn_Choose_Logo.UseVisualStyleBackColor = False
         '
-        'btn_Choose_File
+        'btn_Choose_Folder
         '
-        Me.btn_Choose_File.AutoSize = True
-        Me.btn_Choose_File.BackColor = System.Drawing.Color.White
-        Me.btn_Choose_File.FlatAppearance.BorderColor = System.Drawing.Color.Silver
-        Me.btn_Choose_File.FlatAppearance.MouseDownBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.btn_Choose_File.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.btn_Choose_File.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btn_Choose_File.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.btn_Choose_File.ForeColor = System.Drawing.Color.Black
-        Me.btn_Choose_File.Location = New System.Drawing.Point(20, 98)
-        Me.btn_Choose_File.Name = "btn_Choose_File"
-        Me.btn_Choose_File.Size = New System.Drawing.Size(132, 30)
-        Me.btn_Choose_File.TabIndex = 12
-        Me.btn_Choose_File.Text = "选择文件夹"
-        Me.btn_Choose_File.UseVisualStyleBackColor = False
+        Me.btn_Choose_Folder.AutoSize = True
+        Me.btn_Choose_Folder.BackColor = System.Drawing.Color.White
+        Me.btn_Choose_Folder.FlatAppearance.BorderColor = System.Drawing.Color.Silver
+        Me.btn_Choose_Folder.FlatAppearance.MouseDownBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.btn_Choose_Folder.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.btn_Choose_Folder.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_Choose_Folder.Font = New System.Drawing.Font("Microsoft YaHei", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.btn_Choose_Folder.ForeColor = System.Drawing.Color.Black
+        Me.btn_Choose_Folder.Location = New System.Drawing.Point(20, 98)
+        Me.btn_Choose_Folder.Name = "btn_Choose_Folder"
+        Me.btn_Choose_Folder.Size = New System.Drawing.Size(132, 30)
+        Me.btn_Choose_Folder.TabIndex = 12
+        Me.btn_Choose_Folder.Text = "选择文件夹"
+        Me.btn_Choose_Folder.UseVisualStyleBackColor = False
         '
         'btn_Read_Img
         '
@@ -185,13 +185,13 @@ Partial Class Form1
         Me.lb_Item_Name.TabIndex = 11
         Me.lb_Item_Name.Text = "联系人"
         '
-        'cb_Gen_QRcode
+        'cb_Module_Size
         '
-        Me.cb_Gen_QRcode.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.cb_Gen_QRcode.Location = New System.Drawing.Point(79, 66)
-        Me.cb_Gen_QRcode.Name = "cb_Gen_QRcode"
-        Me.cb_Gen_QRcode.Size = New System.Drawing.Size(121, 23)
-        Me.cb_Gen_QRcode.TabIndex = 1
+        Me.cb_Module_Size.Font = New System.Drawing.Font("Microsoft YaHei", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.cb_Module_Size.Location = New System.Drawing.Point(79, 66)
+        Me.cb_Module_Size.Name = "cb_Module_Size"
+        Me.cb_Module_Size.Size = New System.Drawing.Size(121, 23)
+        Me.cb_Module_Size.TabIndex = 1
         '
         'lb_Qr_Module_Size
         '
@@ -292,12 +292,12 @@ Partial Class Form1
         Me.Controls.Add(Me.btn_Read_Img)
         Me.Controls.Add(Me.btn_Gen_QR)
         Me.Controls.Add(Me.btn_Save_QR)
-        Me.Controls.Add(Me.btn_Choose_File)
-        Me.Controls.Add(Me.btn_Share_QR)
-        Me.Controls.Add(Me.btn_Copy_QR)
-        Me.Controls.Add(Me.cb_Gen_QRcode)
+        Me.Controls.Add(Me.btn_Choose_Folder)
+        Me.Controls.Add(Me.btn_Choose_Logo)
+        Me.Controls.Add(Me.btn_Open_Folder)
+        Me.Controls.Add(Me.cb_Module_Size)
         Me.Controls.Add(Me.lb_Item_Name)
-        Me.Controls.Add(Me.tb_Logo_Border_Size)
+        Me.Controls.Add(Me.tb_Logo_Path)
         Me.Controls.Add(Me.lb_Qr_Module_Size)
         Me.Controls.Add(Me.lb_Logo_Border_Size)
         Me.Controls.Add(Me.tb_Qr_Content)
@@ -311,28 +311,28 @@ Partial Class Form1
         Me.Text = "二维码生成器"
         CType(Me.pb_Generated, System.ComponentModel.ISupportInitialize).EndInit()
         Me.gb_General.ResumeLayout(False)
-        Me.tab1.ResumeLayout(False)
-        Me.tab1.PerformLayout()
+        Me.pnl_Preview.ResumeLayout(False)
+        Me.pnl_Preview.PerformLayout()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents tb_Logo_Border_Size As System.Windows.Forms.TextBox
+    Friend WithEvents tb_Logo_Path As System.Windows.Forms.TextBox
     Friend WithEvents tb_Path_To_Save As System.Windows.Forms.TextBox
     Friend WithEvents pb_Generated As System.Windows.Forms.PictureBox
     Friend WithEvents gb_General As System.Windows.Forms.GroupBox
-    Friend WithEvents tab1 As System.Windows.Forms.Panel
-    Friend WithEvents tb_Custom_Content As System.Windows.Forms.TextBox
+    Friend WithEvents pnl_Preview As System.Windows.Forms.Panel
+    Friend WithEvents tb_Read_Log As System.Windows.Forms.TextBox
     Friend WithEvents tb_Qr_Content As System.Windows.Forms.TextBox
     Friend WithEvents lb_Logo_Border_Size As System.Windows.Forms.Label
-    Friend WithEvents btn_Copy_QR As System.Windows.Forms.Button
-    Friend WithEvents btn_Share_QR As System.Windows.Forms.Button
-    Friend WithEvents btn_Choose_File As System.Windows.Forms.Button
+    Friend WithEvents btn_Open_Folder As System.Windows.Forms.Button
+    Friend WithEvents btn_Choose_Logo As System.Windows.Forms.Button
+    Friend WithEvents btn_Choose_Folder As System.Windows.Forms.Button
     Friend WithEvents btn_Read_Img As System.Windows.Forms.Button
     Friend WithEvents lb_Item_Name As System.Windows.Forms.Label
     Friend WithEvents tb_Module_Size As System.Windows.Forms.TextBox
     Friend WithEvents lb_Qr_Module_Size As System.Windows.Forms.Label
-    Friend WithEvents cb_Gen_QRcode As System.Windows.Forms.ComboBox
+    Friend WithEvents cb_Module_Size As System.Windows.Forms.ComboBox
     Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
     Friend WithEvents FolderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents ml_Help As MetroFramework.Controls.MetroLink

@@ -51,12 +51,12 @@ Partial Public Class Form1
             MessageBox.Show(Global.二维码生成器.My.Resources.message8, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
-        If Me.tb_Logo_Border_Size.Text = "" Then
+        If Me.tb_Logo_Path.Text = "" Then
             MessageBox.Show(Global.二维码生成器.My.Resources.message7, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
         ' 验证文件是否存在
-        If Not My.Computer.FileSystem.FileExists(Me.tb_Logo_Border_Size.Text) Then
+        If Not My.Computer.FileSystem.FileExists(Me.tb_Logo_Path.Text) Then
             MessageBox.Show(Global.二维码生成器.My.Resources.message9, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
@@ -87,14 +87,14 @@ Partial Public Class Form1
                 fileName = Me.tb_Path_To_Save.Text & Global.二维码生成器.My.Resources.lblRoad & Me.tb_File_Name.Text & ".png"
             End If
 
-            ' Each module is db_cellsize pixels, with a two-module quiet zone on every side. For
+            ' Each module is tb_Module_Size pixels, with a two-module quiet zone on every side. For
             ' example, 25 modules at 5 pixels give (25 + 4) * 5 = 145 pixels.
             renderer = New GraphicsRenderer(New FixedModuleSize(CInt(Me.tb_Module_Size.Text), QuietZoneModules.Two), Brushes.Black, Brushes.White)
             size = renderer.SizeCalculator.GetSize(qrCode.Matrix.Width)
             codeImage = New Bitmap(size.CodeWidth, size.CodeWidth)
             g = Graphics.FromImage(codeImage)
             renderer.Draw(g, qrCode.Matrix)
-            logo = Image.FromFile(Me.tb_Logo_Border_Size.Text)
+            logo = Image.FromFile(Me.tb_Logo_Path.Text)
             ' The logo is drawn at its own pixel size and centred with integer division. A logo
             ' wider than the code gets a negative offset and is clipped. Level M recovers only
             ' about 15% of the codewords, so a large logo can make the code unreadable.
@@ -144,7 +144,7 @@ Partial Public Class Form1
                 Me.pb_Generated.Image = Image.FromFile(fileName)
                 ' Centres the picture in the panel. An image larger than the panel gets a negative
                 ' offset.
-                Me.pb_Generated.Location = New Point(CInt((Me.tab1.Width - Me.pb_Generated.Width) / 2), CInt((Me.tab1.Height - Me.pb_Generated.Height) / 2))
+                Me.pb_Generated.Location = New Point(CInt((Me.pnl_Preview.Width - Me.pb_Generated.Width) / 2), CInt((Me.pnl_Preview.Height - Me.pb_Generated.Height) / 2))
             Else
                 MessageBox.Show(Global.二维码生成器.My.Resources.message28, Global.二维码生成器.My.Resources.message1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
@@ -165,7 +165,7 @@ Partial Public Class Form1
     ''' <param name="e"></param>
     ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_sel1_Click(e As Object, o As EventArgs) Handles btn_Choose_File.Click
+    Private Sub btn_sel1_Click(e As Object, o As EventArgs) Handles btn_Choose_Folder.Click
         Dim result As DialogResult
         Dim path As String
         Me.ml_Help.Focus()
@@ -186,7 +186,7 @@ Partial Public Class Form1
     ''' <param name="e"></param>
     ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_logo_Click(e As Object, o As EventArgs) Handles btn_Share_QR.Click
+    Private Sub btn_logo_Click(e As Object, o As EventArgs) Handles btn_Choose_Logo.Click
         Dim result As DialogResult
         Dim path As String
         Me.ml_Help.Focus()
@@ -194,7 +194,7 @@ Partial Public Class Form1
         result = Me.OpenFileDialog.ShowDialog()
         If result = DialogResult.OK Then
             path = Me.OpenFileDialog.FileName
-            Me.tb_Logo_Border_Size.Text = path
+            Me.tb_Logo_Path.Text = path
         End If
     End Sub
 
@@ -204,7 +204,7 @@ Partial Public Class Form1
     ''' <param name="e"></param>
     ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_open_Click(e As Object, o As EventArgs) Handles btn_Copy_QR.Click
+    Private Sub btn_open_Click(e As Object, o As EventArgs) Handles btn_Open_Folder.Click
         Me.ml_Help.Focus()
         If Me.tb_Path_To_Save.Text = "" Then
             MessageBox.Show(Global.二维码生成器.My.Resources.message26, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -241,9 +241,9 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub txt_logo_TextChanged(e As Object, o As EventArgs) Handles tb_Logo_Border_Size.TextChanged
-        If Me.tb_Logo_Border_Size.Text <> "" Then
-            My.Settings.LogoPath = Me.tb_Logo_Border_Size.Text
+    Private Sub txt_logo_TextChanged(e As Object, o As EventArgs) Handles tb_Logo_Path.TextChanged
+        If Me.tb_Logo_Path.Text <> "" Then
+            My.Settings.LogoPath = Me.tb_Logo_Path.Text
             My.Settings.Save()
         End If
     End Sub

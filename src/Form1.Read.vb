@@ -27,8 +27,8 @@ Partial Public Class Form1
             MessageBox.Show("请选择生成二维码的图片！", "提示信息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        tb_Custom_Content.AppendText("选择图片：" & newPath)
-        tb_Custom_Content.ScrollToCaret()
+        tb_Read_Log.AppendText("选择图片：" & newPath)
+        tb_Read_Log.ScrollToCaret()
 
         ' Other files exit silently after being logged; the test finds the extension anywhere in
         ' the path, not only at its end.

@@ -48,14 +48,14 @@ Partial Public Class Form1
     ''' 加载：尺寸列表、上次保存的内容
     ''' </summary>
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.cb_Gen_QRcode.Items.AddRange(New Object() {"5", "10", "15", "20"})
-        Me.cb_Gen_QRcode.SelectedIndex = 1
+        Me.cb_Module_Size.Items.AddRange(New Object() {"5", "10", "15", "20"})
+        Me.cb_Module_Size.SelectedIndex = 1
         Me.tb_File_Name.Text = My.Settings.FileName
         Me.tb_Path_To_Save.Text = My.Settings.SavePath
-        Me.tb_Logo_Border_Size.Text = My.Settings.LogoPath
+        Me.tb_Logo_Path.Text = My.Settings.LogoPath
         Me.tb_Qr_Content.Text = My.Settings.QrContent
         ' 解析日志框盖在预览图上，平时不显示
-        Me.tb_Custom_Content.Hide()
+        Me.tb_Read_Log.Hide()
     End Sub
 
     ''' <summary>
@@ -109,7 +109,7 @@ Partial Public Class Form1
             End If
             ' The selected size must parse as an integer: pixels per module. With a two-module margin
             ' per side, a 21-module code at size 10 is (21+4)*10 = 250 px square.
-            render = New GraphicsRenderer(New FixedModuleSize(CInt(Me.cb_Gen_QRcode.SelectedItem.ToString), QuietZoneModules.Two),
+            render = New GraphicsRenderer(New FixedModuleSize(CInt(Me.cb_Module_Size.SelectedItem.ToString), QuietZoneModules.Two),
                                           Brushes.Black,
                                           Brushes.White)
             If Not Directory.Exists(Me.tb_Path_To_Save.Text) Then
@@ -176,8 +176,8 @@ Partial Public Class Form1
                 Me.pb_Generated.Image = Image.FromFile(QRCodeFileName)
                 ' Centres the box in the panel: panel 400 wide, image 250 gives X = 75; negative when
                 ' the image is larger.
-                Me.pb_Generated.Location = New Point(CInt((Me.tab1.Width - Me.pb_Generated.Width) / 2),
-                                                  CInt((Me.tab1.Height - Me.pb_Generated.Height) / 2))
+                Me.pb_Generated.Location = New Point(CInt((Me.pnl_Preview.Width - Me.pb_Generated.Width) / 2),
+                                                  CInt((Me.pnl_Preview.Height - Me.pb_Generated.Height) / 2))
             Else
                 MessageBox.Show("生成失败", "提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If

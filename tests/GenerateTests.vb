@@ -12,10 +12,10 @@ Public Class GenerateTests
 
     <Fact>
     Public Sub LoadOffersTheSizesWithTenChosen()
-        Assert.Equal({"5", "10", "15", "20"}, Window.cb_Gen_QRcode.Items.Cast(Of String)())
-        Assert.Equal("10", Window.cb_Gen_QRcode.SelectedItem)
+        Assert.Equal({"5", "10", "15", "20"}, Window.cb_Module_Size.Items.Cast(Of String)())
+        Assert.Equal("10", Window.cb_Module_Size.SelectedItem)
         Assert.Equal("5", Window.tb_Module_Size.Text)
-        Assert.False(Window.tb_Custom_Content.Visible)
+        Assert.False(Window.tb_Read_Log.Visible)
     End Sub
 
     <Fact>
@@ -27,7 +27,7 @@ Public Class GenerateTests
         Dim tenPixels As Size = Window.pb_Generated.Image.Size
         Assert.Equal(tenPixels, Window.pb_Generated.Size)
 
-        Window.cb_Gen_QRcode.SelectedItem = "5"
+        Window.cb_Module_Size.SelectedItem = "5"
         Answering(Sub() Window.btn_Save_QR.PerformClick())
         Assert.Equal("生成文件 test 1", ReadPng(Written("code1")))
         Assert.Equal(New Size(tenPixels.Width \ 2, tenPixels.Height \ 2), Window.pb_Generated.Size)
@@ -56,7 +56,7 @@ Public Class GenerateTests
             picture.Save(logo, Imaging.ImageFormat.Png)
         End Using
         Fill("生成二维码 logo", "logo")
-        Window.tb_Logo_Border_Size.Text = logo
+        Window.tb_Logo_Path.Text = logo
         Dim shown = Answering(Sub() Window.btn_Gen_QR.PerformClick())
         Assert.Equal({"提示:已生成"}, shown)
         Assert.Equal("生成二维码 logo", ReadPng(Written("logo")))
@@ -73,9 +73,9 @@ Public Class GenerateTests
         Fill("content", "")
         Assert.Equal({"警告:文件名不能为空，请填写！"}, Answering(Sub() Window.btn_Gen_QR.PerformClick()))
         Fill("content", "empty")
-        Window.tb_Logo_Border_Size.Text = ""
+        Window.tb_Logo_Path.Text = ""
         Assert.Equal({"警告:Logo图片不能为空，请选择！"}, Answering(Sub() Window.btn_Gen_QR.PerformClick()))
-        Window.tb_Logo_Border_Size.Text = IO.Path.Combine(Root, "missing.png")
+        Window.tb_Logo_Path.Text = IO.Path.Combine(Root, "missing.png")
         Assert.Equal({"警告:Logo图片不存在，请重新选择！"}, Answering(Sub() Window.btn_Gen_QR.PerformClick()))
         Assert.False(IO.File.Exists(Written("empty")))
         Assert.False(IO.Directory.Exists(Folder))

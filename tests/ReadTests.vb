@@ -15,7 +15,7 @@ Public Class ReadTests
         Window.tb_Qr_Content.Text = ""
         ReadPicture(Written("read"))
         Assert.Equal("解析 read back 123", Window.tb_Qr_Content.Text)
-        Assert.Equal("选择图片：" & Written("read"), Window.tb_Custom_Content.Text)
+        Assert.Equal("选择图片：" & Written("read"), Window.tb_Read_Log.Text)
     End Sub
 
     <Fact>
