@@ -16,10 +16,10 @@ Partial Public Class Form1
     ''' <summary>
     ''' 生成二维码方法
     ''' </summary>
+    ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_make_Click(e As Object, o As EventArgs) Handles btn_Gen_QR.Click
+    Private Sub btn_Gen_QR_Click(sender As Object, e As EventArgs) Handles btn_Gen_QR.Click
         Dim size As DrawingSize
         Dim fileName As String
         Dim g As Graphics
@@ -162,10 +162,10 @@ Partial Public Class Form1
     ''' <summary>
     ''' 选择生成图片生成路径
     ''' </summary>
+    ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_sel1_Click(e As Object, o As EventArgs) Handles btn_Choose_Folder.Click
+    Private Sub btn_Choose_Folder_Click(sender As Object, e As EventArgs) Handles btn_Choose_Folder.Click
         Dim result As DialogResult
         Dim path As String
         Me.ml_Help.Focus()
@@ -183,10 +183,10 @@ Partial Public Class Form1
     ''' <summary>
     ''' 选择二维码中间的图片
     ''' </summary>
+    ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_logo_Click(e As Object, o As EventArgs) Handles btn_Choose_Logo.Click
+    Private Sub btn_Choose_Logo_Click(sender As Object, e As EventArgs) Handles btn_Choose_Logo.Click
         Dim result As DialogResult
         Dim path As String
         Me.ml_Help.Focus()
@@ -201,10 +201,10 @@ Partial Public Class Form1
     ''' <summary>
     ''' 打开输出文件夹
     ''' </summary>
+    ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    ''' <param name="o"></param>
     ''' <remarks></remarks>
-    Private Sub btn_open_Click(e As Object, o As EventArgs) Handles btn_Open_Folder.Click
+    Private Sub btn_Open_Folder_Click(sender As Object, e As EventArgs) Handles btn_Open_Folder.Click
         Me.ml_Help.Focus()
         If Me.tb_Path_To_Save.Text = "" Then
             MessageBox.Show(Global.二维码生成器.My.Resources.message26, Global.二维码生成器.My.Resources.message3, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -213,35 +213,35 @@ Partial Public Class Form1
         Process.Start(Me.tb_Path_To_Save.Text)
     End Sub
 
-    Private Sub btn_about_Click(e As Object, o As EventArgs) Handles ml_Help.Click
+    Private Sub ml_Help_Click(sender As Object, e As EventArgs) Handles ml_Help.Click
         My.Forms.frmAbout.Show()
     End Sub
 
     ''' <summary>
     ''' Saved on every change. Empty text is not stored, so the last non-empty value is kept.
     ''' </summary>
-    Private Sub txt_content_TextChanged(e As Object, o As EventArgs) Handles tb_Qr_Content.TextChanged
+    Private Sub tb_Qr_Content_TextChanged(sender As Object, e As EventArgs) Handles tb_Qr_Content.TextChanged
         If Me.tb_Qr_Content.Text <> "" Then
             My.Settings.QrContent = Me.tb_Qr_Content.Text
             My.Settings.Save()
         End If
     End Sub
 
-    Private Sub txt_filename_TextChanged(e As Object, o As EventArgs) Handles tb_File_Name.TextChanged
+    Private Sub tb_File_Name_TextChanged(sender As Object, e As EventArgs) Handles tb_File_Name.TextChanged
         If Me.tb_File_Name.Text <> "" Then
             My.Settings.FileName = Me.tb_File_Name.Text
             My.Settings.Save()
         End If
     End Sub
 
-    Private Sub txt_path1_TextChanged(e As Object, o As EventArgs) Handles tb_Path_To_Save.TextChanged
+    Private Sub tb_Path_To_Save_TextChanged(sender As Object, e As EventArgs) Handles tb_Path_To_Save.TextChanged
         If Me.tb_Path_To_Save.Text <> "" Then
             My.Settings.SavePath = Me.tb_Path_To_Save.Text
             My.Settings.Save()
         End If
     End Sub
 
-    Private Sub txt_logo_TextChanged(e As Object, o As EventArgs) Handles tb_Logo_Path.TextChanged
+    Private Sub tb_Logo_Path_TextChanged(sender As Object, e As EventArgs) Handles tb_Logo_Path.TextChanged
         If Me.tb_Logo_Path.Text <> "" Then
             My.Settings.LogoPath = Me.tb_Logo_Path.Text
             My.Settings.Save()

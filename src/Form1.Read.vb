@@ -9,7 +9,7 @@ Imports DS.Api.helper
 Partial Public Class Form1
     Inherits MetroFramework.Forms.MetroForm
 
-    Private Sub 生成_Click(sender As Object, e As EventArgs) Handles btn_Read_Img.Click
+    Private Sub btn_Read_Img_Click(sender As Object, e As EventArgs) Handles btn_Read_Img.Click
         Dim dr As DialogResult
         Dim oldPath As String
         Dim newPath As String

@@ -61,7 +61,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' 生成
     ''' </summary>
-    Private Sub btnCreate_Click(sender As Object, e As EventArgs) Handles btn_Save_QR.Click
+    Private Sub btn_Save_QR_Click(sender As Object, e As EventArgs) Handles btn_Save_QR.Click
         Dim qrCode As QrCode '二维码
         Dim QRCodeFileName As String '生成的二维码名称（包含路径）
         Dim ImgHeight As String '图片高度
