@@ -251,14 +251,14 @@ Partial Public Class Form1
     ''' <summary>
     ''' 二维码解析
     ''' </summary>
-    ''' <param name="e"></param>
+    ''' <param name="path"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Shared Function DecodeQrCode(e As Object) As String
-        ' e is a file path. Returns an empty string when no code is found in the image.
+    Private Shared Function DecodeQrCode(path As String) As String
+        ' Returns an empty string when no code is found in the image.
         Dim reader As New BarcodeReader()
         reader.Options.CharacterSet = "UTF-8"
-        Dim bmp As New Bitmap(CStr(e))
+        Dim bmp As New Bitmap(path)
         Dim result As ZXing.Result = reader.Decode(bmp)
         bmp.Dispose()
         If result Is Nothing Then

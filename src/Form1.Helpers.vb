@@ -87,7 +87,7 @@ Partial Public Class Form1
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Function GetSettingT1(settings As Object) As Object
+    Friend Shared Function GetFileNameSetting(settings As Object) As Object
         Return DirectCast(settings, My.MySettings).FileName
     End Function
 
@@ -97,17 +97,17 @@ Partial Public Class Form1
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Function GetSettingT2(settings As Object) As Object
+    Friend Shared Function GetSavePathSetting(settings As Object) As Object
         Return DirectCast(settings, My.MySettings).SavePath
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Function GetSettingT4(settings As Object) As Object
+    Friend Shared Function GetQrContentSetting(settings As Object) As Object
         Return DirectCast(settings, My.MySettings).QrContent
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Function GetSettingT3(settings As Object) As Object
+    Friend Shared Function GetLogoPathSetting(settings As Object) As Object
         Return DirectCast(settings, My.MySettings).LogoPath
     End Function
 
@@ -351,8 +351,8 @@ Partial Public Class Form1
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Function GenerateQrCode(form As Object) As Object
-        Return DirectCast(form, Form1).btn_Gen_QR()
+    Friend Shared Function GetGenerateButton(form As Object) As Object
+        Return DirectCast(form, Form1).btn_Gen_QR
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
@@ -389,7 +389,7 @@ Partial Public Class Form1
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Function GetForm2(forms As Object) As Object
+    Friend Shared Function GetAboutForm(forms As Object) As Object
         ' My.Forms creates the default instance on first access and again after it has been
         ' disposed.
         Return DirectCast(forms, My.MyProject.MyForms).frmAbout
@@ -401,7 +401,7 @@ Partial Public Class Form1
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub SetSettingT4(settings As Object, value As Object)
+    Friend Shared Sub SetQrContentSetting(settings As Object, value As Object)
         DirectCast(settings, My.MySettings).QrContent = DirectCast(value, String)
     End Sub
 
@@ -413,17 +413,17 @@ Partial Public Class Form1
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub SetSettingT1(settings As Object, value As Object)
+    Friend Shared Sub SetFileNameSetting(settings As Object, value As Object)
         DirectCast(settings, My.MySettings).FileName = DirectCast(value, String)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub SetSettingT2(settings As Object, value As Object)
+    Friend Shared Sub SetSavePathSetting(settings As Object, value As Object)
         DirectCast(settings, My.MySettings).SavePath = DirectCast(value, String)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub SetSettingT3(settings As Object, value As Object)
+    Friend Shared Sub SetLogoPathSetting(settings As Object, value As Object)
         DirectCast(settings, My.MySettings).LogoPath = DirectCast(value, String)
     End Sub
 
@@ -444,8 +444,8 @@ Partial Public Class Form1
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Function CallHelper(value As Object) As Object
-        Return DecodeQrCode(value)
+    Friend Shared Function DecodeQrCodeFile(path As Object) As Object
+        Return DecodeQrCode(path)
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>

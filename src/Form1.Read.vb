@@ -20,7 +20,7 @@ Partial Public Class Form1
         End If
         oldPath = OpenFileDialog.FileName
         ' Lowercasing lets the .jpg/.png test match any case; the lowered path is what gets logged
-        ' and passed to Create2Code.
+        ' and passed to ReadQrCode.
         newPath = LCase(oldPath)
 
         If newPath = "" Then
@@ -39,11 +39,11 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        Create2Code(newPath)
+        ReadQrCode(newPath)
     End Sub
 
     ' 解析图片中的二维码，内容放进二维码内容框
-    Private Sub Create2Code(path As String)
+    Private Sub ReadQrCode(path As String)
         Dim text As String
 
         text = DecodeQrCode(path)

@@ -56,6 +56,6 @@ Public Class FieldTests
         End Using
         Dim settings As Object = Form1.GetSettings()
         Assert.Equal({IO.Path.GetFileName(Root), Folder, Folder & ".png", "saved content " & Folder},
-                     {Form1.GetSettingT1(settings), Form1.GetSettingT2(settings), Form1.GetSettingT3(settings), Form1.GetSettingT4(settings)})
+                     {Form1.GetFileNameSetting(settings), Form1.GetSavePathSetting(settings), Form1.GetLogoPathSetting(settings), Form1.GetQrContentSetting(settings)})
     End Sub
 End Class
