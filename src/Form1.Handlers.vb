@@ -23,19 +23,15 @@ Partial Public Class Form1
         Dim size As DrawingSize
         Dim fileName As String
         Dim g As Graphics
-        Dim heightText As String
+        Dim imgHeight As Integer
         Dim logo As Image
         Dim logoPos As Point
         Dim codeImage As Bitmap
         Dim qrCode As QrCode
         Dim encoder As QrEncoder
         Dim renderer As GraphicsRenderer
-        Dim widthText As String
+        Dim imgWidth As Integer
         Dim tries As Integer
-        Dim makeButton As Button
-        Dim parts As String()
-        Dim imgSize As Integer
-        Dim resetButton As Button
 
         Me.ml_Help.Focus()
         ' Fields are checked in order, and only the first empty one is reported.
@@ -63,10 +59,8 @@ Partial Public Class Form1
 
         ' Disabled until the end of this method so a second click cannot start another run.
         ' The text and state are restored below.
-        makeButton = Me.btn_Gen_QR
-        makeButton.Text = Global.二维码生成器.My.Resources.message_nt
-        makeButton.Enabled = False
-        makeButton = Nothing
+        Me.btn_Gen_QR.Text = Global.二维码生成器.My.Resources.message_nt
+        Me.btn_Gen_QR.Enabled = False
         Try
             If Me.pb_Generated.Image IsNot Nothing Then Me.pb_Generated.Image.Dispose()
             Me.pb_Generated.Image = Nothing
@@ -76,13 +70,7 @@ Partial Public Class Form1
             ' With index 3 and file name "qr", the name becomes "qr3.png" after the folder and
             ' separator. With index 0 it is just "qr.png".
             If index <> 0 Then
-                parts = New String(4) {}
-                parts(0) = Me.tb_Path_To_Save.Text
-                parts(1) = Global.二维码生成器.My.Resources.lblRoad
-                parts(2) = Me.tb_File_Name.Text
-                parts(3) = index.ToString()
-                parts(4) = ".png"
-                fileName = String.Concat(parts)
+                fileName = Me.tb_Path_To_Save.Text & Global.二维码生成器.My.Resources.lblRoad & Me.tb_File_Name.Text & index.ToString() & ".png"
             Else
                 fileName = Me.tb_Path_To_Save.Text & Global.二维码生成器.My.Resources.lblRoad & Me.tb_File_Name.Text & ".png"
             End If
@@ -112,13 +100,7 @@ Partial Public Class Form1
                     Exit Do
                 End If
                 index += 1
-                parts = New String(4) {}
-                parts(0) = Me.tb_Path_To_Save.Text
-                parts(1) = Global.二维码生成器.My.Resources.lblRoad
-                parts(2) = Me.tb_File_Name.Text
-                parts(3) = index.ToString()
-                parts(4) = ".png"
-                fileName = String.Concat(parts)
+                fileName = Me.tb_Path_To_Save.Text & Global.二维码生成器.My.Resources.lblRoad & Me.tb_File_Name.Text & index.ToString() & ".png"
                 tries += 1
             Loop While tries <= 1000
             codeImage.Dispose()
@@ -132,14 +114,12 @@ Partial Public Class Form1
                 ' leaves no handle open.
                 Using fs As New FileStream(fileName, FileMode.Open, FileAccess.Read)
                     Dim img As Image = Image.FromStream(fs)
-                    imgSize = img.Width
-                    widthText = imgSize.ToString()
-                    imgSize = img.Height
-                    heightText = imgSize.ToString()
+                    imgWidth = img.Width
+                    imgHeight = img.Height
                     img.Dispose()
                 End Using
-                Me.pb_Generated.Width = CInt(widthText)
-                Me.pb_Generated.Height = CInt(heightText)
+                Me.pb_Generated.Width = imgWidth
+                Me.pb_Generated.Height = imgHeight
                 ' Image.FromFile keeps the file locked while the picture shows it.
                 Me.pb_Generated.Image = Image.FromFile(fileName)
                 ' Centres the picture in the panel. An image larger than the panel gets a negative
@@ -152,10 +132,8 @@ Partial Public Class Form1
             ' Moves past the number just used, so the next click starts from the following name.
             index += 1
         Finally
-            resetButton = Me.btn_Gen_QR
-            resetButton.Text = Global.二维码生成器.My.Resources.message_del
-            resetButton.Enabled = True
-            resetButton = Nothing
+            Me.btn_Gen_QR.Text = Global.二维码生成器.My.Resources.message_del
+            Me.btn_Gen_QR.Enabled = True
         End Try
     End Sub
 

@@ -64,17 +64,13 @@ Partial Public Class Form1
     Private Sub btn_Save_QR_Click(sender As Object, e As EventArgs) Handles btn_Save_QR.Click
         Dim qrCode As QrCode '二维码
         Dim QRCodeFileName As String '生成的二维码名称（包含路径）
-        Dim ImgHeight As String '图片高度
+        Dim ImgHeight As Integer '图片高度
         Dim qrEncoder As QrEncoder '编码器
         Dim render As GraphicsRenderer '绘图
-        Dim ImgWidth As String '图片宽度
+        Dim ImgWidth As Integer '图片宽度
         Dim RoundCount As Integer '轮询次数（避免循环）
         Dim CodeStream As System.IO.FileStream '文件流
         Dim ImgStream As System.IO.FileStream '读取文件流
-        Dim Bt As Button '按钮（用于禁用按钮）
-        Dim Config() As String '文件名格式
-        Dim ImgSize As Integer '图片尺寸
-        Dim BtDone As Button '按钮（用于启用按钮）
 
         Me.ml_Help.Select()
 
@@ -92,10 +88,8 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        Bt = Me.btn_Save_QR
-        Bt.Text = "正在生成....."
-        Bt.Enabled = False
-        Bt = Nothing
+        Me.btn_Save_QR.Text = "正在生成....."
+        Me.btn_Save_QR.Enabled = False
         Try
             If Me.pb_Generated.Image IsNot Nothing Then Me.pb_Generated.Image.Dispose()
             Me.pb_Generated.Image = Nothing
@@ -122,13 +116,7 @@ Partial Public Class Form1
                 ' C:\qr\code3.png, with the number joined straight on.
                 QRCodeFileName = Me.tb_Path_To_Save.Text & "\" & Me.tb_File_Name.Text & ".png"
             Else
-                Config = New String(4) {}
-                Config(0) = Me.tb_Path_To_Save.Text
-                Config(1) = "\"
-                Config(2) = Me.tb_File_Name.Text
-                Config(3) = Me.Count.ToString
-                Config(4) = ".png"
-                QRCodeFileName = String.Concat(Config)
+                QRCodeFileName = Me.tb_Path_To_Save.Text & "\" & Me.tb_File_Name.Text & Me.Count.ToString & ".png"
             End If
 
             ' At most 1001 names are checked; if every one exists, nothing is written.
@@ -144,13 +132,7 @@ Partial Public Class Form1
                 ' The name is taken, so raise Count so that both this loop and later clicks move past
                 ' it.
                 Me.Count = Me.Count + 1
-                Config = New String(4) {}
-                Config(0) = Me.tb_Path_To_Save.Text
-                Config(1) = "\"
-                Config(2) = Me.tb_File_Name.Text
-                Config(3) = Me.Count.ToString
-                Config(4) = ".png"
-                QRCodeFileName = String.Concat(Config)
+                QRCodeFileName = Me.tb_Path_To_Save.Text & "\" & Me.tb_File_Name.Text & Me.Count.ToString & ".png"
                 RoundCount = RoundCount + 1
             Loop While RoundCount <= 1000
 
@@ -165,14 +147,12 @@ Partial Public Class Form1
                 ImgStream = New FileStream(QRCodeFileName, FileMode.Open, FileAccess.Read)
                 Using ImgStream
                     Dim Img As Image = Image.FromStream(ImgStream)
-                    ImgSize = Img.Width
-                    ImgWidth = ImgSize.ToString
-                    ImgSize = Img.Height
-                    ImgHeight = ImgSize.ToString
+                    ImgWidth = Img.Width
+                    ImgHeight = Img.Height
                     Img.Dispose()
                 End Using
-                Me.pb_Generated.Width = CInt(ImgWidth)
-                Me.pb_Generated.Height = CInt(ImgHeight)
+                Me.pb_Generated.Width = ImgWidth
+                Me.pb_Generated.Height = ImgHeight
                 Me.pb_Generated.Image = Image.FromFile(QRCodeFileName)
                 ' Centres the box in the panel: panel 400 wide, image 250 gives X = 75; negative when
                 ' the image is larger.
@@ -185,10 +165,8 @@ Partial Public Class Form1
             ' Runs after every click, so the next click starts from a numbered name.
             Me.Count = Me.Count + 1
         Finally
-            BtDone = Me.btn_Save_QR
-            BtDone.Text = "生成"
-            BtDone.Enabled = True
-            BtDone = Nothing
+            Me.btn_Save_QR.Text = "生成"
+            Me.btn_Save_QR.Enabled = True
         End Try
     End Sub
 
